@@ -289,14 +289,15 @@ Partial Public Class Form1
             str = RichTextBox1.Text
             pdum = RichTextBox1.Text.Length
             n = 0
-            For t = 1 To pdum
+            For t = 1 To pdum - 1
                 If str(t - 1) <> "." And str(t - 1) = "0" Then
                     n = n + 1
                 Else
                     Exit For
                 End If
             Next
-            ' n counts the leading "0" characters. The loop copies the remaining pdum - n
+            ' n counts the leading "0" characters ahead of the last character, so a lone "0"
+            ' stays. The loop copies the remaining pdum - n
             ' characters from the end backwards into the front of MyChars; for "0012", n = 2 and
             ' "12" goes into MyChars(0) and MyChars(1).
             If Not n = 0 Then

@@ -271,10 +271,10 @@ Partial Public Class Form1
             Dim fg As String = RichTextBox2.Text
             Dim len As Integer = RichTextBox2.Text.Length
             Dim j As Integer = 0
-            For i As Integer = 1 To len
+            For i As Integer = 1 To len - 1
                 ' The "." test adds nothing to the "0" test, so j is simply the number of leading
-                ' "0" characters. The count stops at the first other character: "007.5" gives j =
-                ' 2.
+                ' "0" characters ahead of the last character, so a lone "0" stays. The count stops
+                ' at the first other character: "007.5" gives j = 2.
                 If Not fg.Chars(i - 1) = "." And fg.Chars(i - 1) = "0" Then
                     j = j + 1
                 Else
