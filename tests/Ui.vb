@@ -3,30 +3,47 @@ Imports System.Threading
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
-''' Runs each test on a thread of its own with a message loop, as the program runs Form1 on its
-''' main thread: My.Forms keeps one Form1 a thread, so every test starts a fresh one.
+''' Runs every test on one thread with a message loop, as the program runs Form1 on its main
+''' thread (Mono posts each BackgroundWorker's completion to the first such thread). After each
+''' test its forms are disposed, so My.Forms gives the next test a new Form1.
 ''' </summary>
 Public Module Ui
+    Private ReadOnly Work As New Concurrent.BlockingCollection(Of Action)
+    Private UiThread As Thread
+
     Public Sub Run(body As Action)
+        SyncLock Work
+            If UiThread Is Nothing Then
+                UiThread = New Thread(
+                    Sub()
+                        Do
+                            Dim item As Action = Nothing
+                            If Work.TryTake(item, 10) Then item()
+                            Application.DoEvents()
+                        Loop
+                    End Sub) With {.IsBackground = True}
+                UiThread.SetApartmentState(ApartmentState.STA)
+                UiThread.Start()
+            End If
+        End SyncLock
         Dim failure As Exception = Nothing
-        Dim t As New Thread(
-            Sub()
-                Try
-                    body()
-                Catch ex As Exception
-                    failure = ex
-                Finally
-                    For Each f In Application.OpenForms.Cast(Of Form).ToList()
-                        Try
-                            f.Dispose()
-                        Catch
-                        End Try
-                    Next
-                End Try
-            End Sub)
-        t.SetApartmentState(ApartmentState.STA)
-        t.Start()
-        If Not t.Join(TimeSpan.FromMinutes(3)) Then Throw New TimeoutException("test thread hangs")
+        Dim done As New ManualResetEventSlim()
+        Work.Add(Sub()
+                     Try
+                         body()
+                     Catch ex As Exception
+                         failure = ex
+                     Finally
+                         For Each f In Application.OpenForms.Cast(Of Form).ToList()
+                             Try
+                                 f.Dispose()
+                             Catch
+                             End Try
+                         Next
+                         done.Set()
+                     End Try
+                 End Sub)
+        If Not done.Wait(TimeSpan.FromMinutes(1)) Then Throw New TimeoutException("test hangs")
         If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
     End Sub
 
@@ -46,10 +63,10 @@ Public Module Ui
         Loop While sw.ElapsedMilliseconds < ms
     End Sub
 
-    Public Sub WaitFor(condition As Func(Of Boolean), Optional seconds As Integer = 60)
+    Public Sub WaitFor(condition As Func(Of Boolean), Optional seconds As Integer = 60, Optional state As Func(Of String) = Nothing)
         Dim sw = Stopwatch.StartNew()
         Do Until condition()
-            If sw.Elapsed.TotalSeconds > seconds Then Throw New TimeoutException("condition not met")
+            If sw.Elapsed.TotalSeconds > seconds Then Throw New TimeoutException("condition not met " & state?.Invoke())
             Application.DoEvents()
             Thread.Sleep(5)
         Loop
@@ -58,7 +75,7 @@ Public Module Ui
     ''' <summary>Clicks an operation button and waits until Timer1 has switched it on again.</summary>
     Public Sub Click(f As EVDAZA.Form1, b As Button)
         b.PerformClick()
-        WaitFor(Function() b.Enabled AndAlso Not f.All.IsBusy)
+        WaitFor(Function() b.Enabled AndAlso Not f.All.IsBusy, 20, Function() $"{b.Text} enabled={b.Enabled} busy={f.All.IsBusy} timer={f.Timer1.Enabled} r1={f.RichTextBox1.Text} r3={f.RichTextBox3.Text}")
         Pump()
     End Sub
 
@@ -78,7 +95,10 @@ Public Module Ui
                             Dim all = Controls(f)
                             Dim b = all.OfType(Of Button).FirstOrDefault(Function(c) c.Text.Replace("&", "") = buttonText AndAlso c.Visible AndAlso c.Enabled)
                             If b Is Nothing Then Continue For
-                            Dim texts = f.Text & vbLf & String.Join(vbLf, all.Select(Function(c) c.Text))
+                            ' Mono's message box paints its message itself and keeps it in a field.
+                            Dim painted = f.GetType().GetFields(Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).
+                                Where(Function(x) x.FieldType Is GetType(String)).Select(Function(x) CStr(x.GetValue(f)))
+                            Dim texts = f.Text & vbLf & String.Join(vbLf, all.Select(Function(c) c.Text).Concat(painted))
                             f.Invoke(Sub()
                                          If before IsNot Nothing Then before(f)
                                          b.PerformClick()
@@ -91,6 +111,14 @@ Public Module Ui
                 Throw New TimeoutException("no window with " & buttonText)
             End Function)
     End Function
+
+    ''' <summary>Delivers a mouse click to a box, which is how the keypad learns its target.</summary>
+    Public Sub ClickBox(box As Control)
+        Dim args As New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)
+        For Each name In {"OnMouseDown", "OnMouseClick"}
+            GetType(Control).GetMethod(name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(box, {args})
+        Next
+    End Sub
 
     Public Function Controls(c As Control) As List(Of Control)
         Dim list As New List(Of Control)
