@@ -174,6 +174,8 @@ Partial Public Class Form1
         End If
 
         req1 = 1
+        ' The program's own version, major.minor as the build file sets it, for the update check.
+        Version = Val(My.Application.Info.Version.ToString(2))
 
         ' Settings and background loading share one Try. A failure at any step skips the steps
         ' after it without any message.
