@@ -58,14 +58,14 @@ Public Class MainWindowTests
         Ui.Run(Sub()
                    Dim f = Ui.Start()
                    f.RichTextBox3.Text = "9"
-                   Dim asked = Ui.Answer("Cancel")
-                   Assert.Equal("9", Calc(f, f.Button5, "901", "0"))
-                   Assert.Contains("more than 1 hour", asked.Result)
+                   f.RichTextBox1.Text = "901"
+                   Assert.Contains("more than 1 hour", Ui.ClickAndAnswer(f, f.Button5, "Cancel"))
+                   Assert.Equal("9", f.RichTextBox3.Text)
                    f.CheckBox4.Checked = True
                    f.RichTextBox10.Text = "900"
-                   asked = Ui.Answer("OK")
-                   Assert.Equal("901", Calc(f, f.Button5, "901", "1"))
-                   Assert.Contains("more than 1 hour", asked.Result)
+                   f.RichTextBox2.Text = "1"
+                   Assert.Contains("more than 1 hour", Ui.ClickAndAnswer(f, f.Button5, "OK"))
+                   Assert.Equal("901", f.RichTextBox3.Text)
                End Sub)
     End Sub
 
@@ -77,9 +77,9 @@ Public Class MainWindowTests
                    Assert.Equal("1024", Calc(f, f.Button24, "2", "10"))
                    Assert.Equal("3", Calc(f, f.Button25, "27", "3"))
                    Assert.Equal("2", Calc(f, f.Button31, "17", "5"))
-                   Dim refused = Ui.Answer("OK")
-                   Assert.Equal("2", Calc(f, f.Button25, "27", "12"))
-                   Assert.Contains("between 1-9", refused.Result)
+                   f.RichTextBox2.Text = "12"
+                   Assert.Contains("between 1-9", Ui.ClickAndAnswer(f, f.Button25, "OK"))
+                   Assert.Equal("2", f.RichTextBox3.Text)
                End Sub)
     End Sub
 
@@ -88,12 +88,12 @@ Public Class MainWindowTests
         Ui.Run(Sub()
                    Dim f = Ui.Start()
                    f.RichTextBox3.Text = "7"
-                   Dim refused = Ui.Answer("OK")
-                   Assert.Equal("7", Calc(f, f.Button1, "1a", "2"))
-                   Assert.Contains("valid characters", refused.Result)
-                   refused = Ui.Answer("OK")
-                   Assert.Equal("7", Calc(f, f.Button1, "1.2.3", "2"))
-                   Assert.Contains("more than one <.> in Num1", refused.Result)
+                   f.RichTextBox1.Text = "1a"
+                   Assert.Contains("valid characters", Ui.ClickAndAnswer(f, f.Button1, "OK"))
+                   Assert.Equal("7", f.RichTextBox3.Text)
+                   f.RichTextBox1.Text = "1.2.3"
+                   Assert.Contains("more than one <.> in Num1", Ui.ClickAndAnswer(f, f.Button1, "OK"))
+                   Assert.Equal("7", f.RichTextBox3.Text)
                End Sub)
     End Sub
 
@@ -230,11 +230,12 @@ Public Class MainWindowTests
                    End Sub)
             EVDAZA.My.MySettings.Default.Reload()
             Ui.Run(Sub()
-                       Dim f = Ui.Start()
+                       Dim f = Ui.NewStart()
                        Assert.Equal(14, f.RichTextBox2.Font.Size)
                        Assert.Equal(Color.Blue.ToArgb(), f.RichTextBox2.ForeColor.ToArgb())
                        Assert.Equal(Color.Red.ToArgb(), f.CheckBox1.ForeColor.ToArgb())
                        Assert.Equal(Color.Yellow.ToArgb(), f.Label2.BackColor.ToArgb())
+                       f.Hide()
                    End Sub)
         Finally
             EVDAZA.My.MySettings.Default.Reset()

@@ -1,14 +1,18 @@
 Imports System.IO
 
 Public Class StartTests
+    Private Shared ReadOnly ProTxt As String = Path.Combine(Path.GetDirectoryName(GetType(EVDAZA.Form1).Assembly.Location), "Pro.txt")
+
     <Fact>
     Public Sub StartShowsZerosAndWritesProTxt()
         Ui.Run(Sub()
-                   Dim f = Ui.Start()
+                   File.Delete(ProTxt)
+                   Dim f = Ui.NewStart()
                    Assert.True(f.Visible)
                    Assert.Equal("0", f.RichTextBox1.Text)
                    Assert.Equal("0", f.RichTextBox2.Text)
-                   Assert.True(File.Exists(Path.Combine(Path.GetDirectoryName(GetType(EVDAZA.Form1).Assembly.Location), "Pro.txt")))
+                   Assert.True(File.Exists(ProTxt))
+                   f.Hide()
                End Sub)
     End Sub
 

@@ -4,8 +4,8 @@ Imports System.Threading
 
 ''' <summary>
 ''' Runs every test on one thread with a message loop, as the program runs Form1 on its main
-''' thread (Mono posts each BackgroundWorker's completion to the first such thread). After each
-''' test its forms are disposed, so My.Forms gives the next test a new Form1.
+''' thread (Mono posts each BackgroundWorker's completion to the first such thread). Forms are not
+''' disposed between tests: under Mono that at times leaves later message boxes unshown.
 ''' </summary>
 Public Module Ui
     Private ReadOnly Work As New Concurrent.BlockingCollection(Of Action)
@@ -34,12 +34,6 @@ Public Module Ui
                      Catch ex As Exception
                          failure = ex
                      Finally
-                         For Each f In Application.OpenForms.Cast(Of Form).ToList()
-                             Try
-                                 f.Dispose()
-                             Catch
-                             End Try
-                         Next
                          done.Set()
                      End Try
                  End Sub)
@@ -47,9 +41,28 @@ Public Module Ui
         If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
     End Sub
 
-    ''' <summary>Form1 as the program starts it: the default instance, shown.</summary>
+    ''' <summary>
+    ''' Form1 as the program shows it, the default instance that the dialogs reach, set back to
+    ''' its started state and with Num1 as the box last clicked.
+    ''' </summary>
     Public Function Start() As EVDAZA.Form1
         Dim f = EVDAZA.My.MyProject.Forms.Form1
+        f.Show()
+        For Each c In {f.CheckBox1, f.CheckBox2, f.CheckBox3, f.CheckBox4}
+            c.Checked = False
+        Next
+        f.RichTextBox1.Text = "0"
+        f.RichTextBox2.Text = "0"
+        f.RichTextBox3.Text = ""
+        f.RichTextBox10.Text = ""
+        ClickBox(f.RichTextBox1)
+        Pump()
+        Return f
+    End Function
+
+    ''' <summary>A new start of the program's main window, as a restart shows it.</summary>
+    Public Function NewStart() As EVDAZA.Form1
+        Dim f As New EVDAZA.Form1()
         f.Show()
         Pump()
         Return f
@@ -63,10 +76,10 @@ Public Module Ui
         Loop While sw.ElapsedMilliseconds < ms
     End Sub
 
-    Public Sub WaitFor(condition As Func(Of Boolean), Optional seconds As Integer = 60, Optional state As Func(Of String) = Nothing)
+    Public Sub WaitFor(condition As Func(Of Boolean), Optional seconds As Integer = 60)
         Dim sw = Stopwatch.StartNew()
         Do Until condition()
-            If sw.Elapsed.TotalSeconds > seconds Then Throw New TimeoutException("condition not met " & state?.Invoke())
+            If sw.Elapsed.TotalSeconds > seconds Then Throw New TimeoutException("condition not met")
             Application.DoEvents()
             Thread.Sleep(5)
         Loop
@@ -75,9 +88,19 @@ Public Module Ui
     ''' <summary>Clicks an operation button and waits until Timer1 has switched it on again.</summary>
     Public Sub Click(f As EVDAZA.Form1, b As Button)
         b.PerformClick()
-        WaitFor(Function() b.Enabled AndAlso Not f.All.IsBusy, 20, Function() $"{b.Text} enabled={b.Enabled} busy={f.All.IsBusy} timer={f.Timer1.Enabled} r1={f.RichTextBox1.Text} r3={f.RichTextBox3.Text}")
+        WaitFor(Function() b.Enabled AndAlso Not f.All.IsBusy, 20)
         Pump()
     End Sub
+
+    ''' <summary>
+    ''' Clicks an operation button whose job asks or refuses in a message box, answers the box and
+    ''' gives what it said.
+    ''' </summary>
+    Public Function ClickAndAnswer(f As EVDAZA.Form1, b As Button, buttonText As String) As String
+        Dim shown = Answer(buttonText)
+        Click(f, b)
+        Return shown.Result
+    End Function
 
     ''' <summary>
     ''' Watches for the next window (message box or dialog) that offers a button with this text,
@@ -87,10 +110,10 @@ Public Module Ui
         Return Task.Run(
             Function()
                 Dim sw = Stopwatch.StartNew()
-                Do While sw.Elapsed.TotalSeconds < 60
+                Do While sw.Elapsed.TotalSeconds < 30
                     Thread.Sleep(50)
                     Try
-                        For Each f In Application.OpenForms.Cast(Of Form).ToList()
+                        For Each f In Windows()
                             If TypeOf f Is EVDAZA.Form1 OrElse Not f.Visible Then Continue For
                             Dim all = Controls(f)
                             Dim b = all.OfType(Of Button).FirstOrDefault(Function(c) c.Text.Replace("&", "") = buttonText AndAlso c.Visible AndAlso c.Enabled)
@@ -103,6 +126,9 @@ Public Module Ui
                                          If before IsNot Nothing Then before(f)
                                          b.PerformClick()
                                      End Sub)
+                            Do While f.Visible AndAlso Not f.IsDisposed
+                                Thread.Sleep(20)
+                            Loop
                             Return texts
                         Next
                     Catch ex As InvalidOperationException
@@ -110,6 +136,19 @@ Public Module Ui
                 Loop
                 Throw New TimeoutException("no window with " & buttonText)
             End Function)
+    End Function
+
+    ''' <summary>
+    ''' Every form that has a window now, on any thread. Mono drops a form from OpenForms when its
+    ''' window is made again, so its own table of windows is read.
+    ''' </summary>
+    Private Function Windows() As List(Of Form)
+        Dim table = DirectCast(GetType(Form).Assembly.GetType("System.Windows.Forms.Hwnd").
+            GetField("windows", Reflection.BindingFlags.Static Or Reflection.BindingFlags.NonPublic).GetValue(Nothing), Collections.Hashtable)
+        SyncLock table
+            Return table.Keys.Cast(Of IntPtr)().Select(Function(h) TryCast(Control.FromHandle(h), Form)).
+                Where(Function(f) f IsNot Nothing).Distinct().ToList()
+        End SyncLock
     End Function
 
     ''' <summary>Delivers a mouse click to a box, which is how the keypad learns its target.</summary>
