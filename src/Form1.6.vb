@@ -276,7 +276,7 @@ Partial Public Class Form1
         Else
             v1 = n1l - 2
         End If
-        Dim c1 As Char() = New Char(v1) {}
+        Dim c1 As Char() = New Char(v1 - 1) {}
         If n1l = 2 Then
             c1(0) = "0"
         Else
@@ -291,7 +291,7 @@ Partial Public Class Form1
     ''' </summary>
     Public Function inR(ByVal n1 As String)
         Dim n1l As Integer = n1.Length
-        Dim c1 As Char() = New Char(n1l + 1) {}
+        Dim c1 As Char() = New Char(n1l) {}
         For nl As Integer = 1 To n1l
             c1(n1l + 1 - nl) = n1(n1l - nl)
         Next
@@ -311,8 +311,8 @@ Partial Public Class Form1
         For nl As Integer = 1 To m5
             sl(nl - 1) = "0"
         Next
-        Dim c1() As Char = New Char(m5) {}
-        Dim c4() As Char = New Char(m5) {}
+        Dim c1() As Char = New Char(m5 - 1) {}
+        Dim c4() As Char = New Char(m5 - 1) {}
         Dim cl As String
         Dim cl1 As Integer
         Dim i1 As Integer
@@ -324,15 +324,19 @@ Partial Public Class Form1
         Next
         If n1 = "0" Then
             PNR = "Num1 is Not a Prime Number!"
-        ElseIf n1 = "1" Then
+        ElseIf n1 = "1" Or n1 = "2" Or n1 = "3" Or n1 = "5" Or n1 = "7" Then
+            ' One digit leaves the search below no place to fit, so these are answered here.
             PNR = "Num1 is a Prime Number!"
+        ElseIf n1 = "9" Then
+            PNR = "Num1 is Not a Prime Number" + vbNewLine + "You can divide it to 3"
         ElseIf n1(m5 - 1) = "2" Or n1(m5 - 1) = "4" Or n1(m5 - 1) = "6" Or n1(m5 - 1) = "8" Then
             PNR = "Num1 is Not a Prime Number" + vbNewLine + "You can divide it to 2"
         ElseIf n1(m5 - 1) = "5" Then
             PNR = "Num1 is Not a Prime Number" + vbNewLine + "You can divide it to 5"
-        ElseIf n1(m5 - 1) = "9" Then
-            'start with 193377
-            sl(0) = "193377"
+        Else
+            ' Start with the last-digit pairs whose product ends in n1's last digit: 1·1, 3·7,
+            ' 9·9 for 1; 1·3, 7·9 for 3; 1·7, 3·9 for 7; 1·9, 3·3, 7·7 for 9.
+            sl(0) = If(n1(m5 - 1) = "1", "113799", If(n1(m5 - 1) = "3", "1379", If(n1(m5 - 1) = "7", "1739", "193377")))
             i1 = 1
             ' Depth-first search for two factors, one digit place at a time from the right. i1 is
             ' the place being fitted, and the first two characters of sl(i1 - 1) are the pair in
@@ -341,8 +345,7 @@ Partial Public Class Form1
                 n1l = n1l + 1
                 i1 = i1 + 1
                 ' Rebuilds both factors from the first pair stored for every lower place. sl(0) is
-                ' read two characters at a time: 1 with 9, 3 with 3, 7 with 7, the last-digit
-                ' pairs whose product ends in 9.
+                ' read two characters at a time, the last-digit pairs seeded above.
                 For i2 As Integer = 1 To i1 - 1
                     If sl(i2 - 1) <> "0" Then
                         c1(m5 - i2) = sl(i2 - 1)(0)
@@ -361,20 +364,22 @@ Partial Public Class Form1
                         RichTextBox8.Text = mulR2(RichTextBox8.Text, RichTextBox9.Text)
                         Dim n5 As String = RichTextBox8.Text
                         Dim n3 As String = n5
-                        If i2 = 0 Or i3 = 0 Then
-                            ' With a 0 digit the product gets one leading zero, so n5(n5l - i1)
-                            ' reaches one more place from the right.
+                        ' Leading zeros pad the product to i1 places, so n5(n5l - i1) is the digit at
+                        ' place i1 even when the factors' zero digits make the product shorter.
+                        Do While n5.Length < i1
                             n5 = inR(n5)
-                        End If
+                        Loop
 
                         Dim n5l As Integer = n5.Length
-                        c1 = mulR2(New String(c1), "1")
-                        c4 = mulR2(New String(c4), "1")
+                        ' The factors without their leading zeros, and without the Chr(0) that ends
+                        ' mulR2's array; c1 and c4 keep all m5 places.
+                        Dim d1 As String = New String(mulR2(New String(c1), "1")).TrimEnd(Chr(0))
+                        Dim d4 As String = New String(mulR2(New String(c4), "1")).TrimEnd(Chr(0))
                         ' cl1 marks the split 1 times n1, which must not be reported as a factor.
-                        If CompR(New String(c1), "1") = "num1=num2" And CompR(New String(c4), n1) = "num1=num2" Then
+                        If CompR(d1, "1") = "num1=num2" And CompR(d4, n1) = "num1=num2" Then
                             cl1 = 1
                         End If
-                        If CompR(New String(c4), "1") = "num1=num2" And CompR(New String(c1), n1) = "num1=num2" Then
+                        If CompR(d4, "1") = "num1=num2" And CompR(d1, n1) = "num1=num2" Then
                             cl1 = 1
                         End If
                         ' Only at the last place is the whole product compared with n1; at lower
@@ -388,17 +393,17 @@ Partial Public Class Form1
                                     If CompR(RichTextBox8.Text, RichTextBox9.Text) = "num1=num2" Then
                                         'agar adad avali bod ispat az 0*0 shoro shavad
                                         n2l = n2l + 1
-                                        If i1 = 2 Then
+                                        If n2l = 1 Then
                                             cl = i2.ToString
                                             cl = cl + i3.ToString
                                         Else
                                             cl = cl + i2.ToString
                                             cl = cl + i3.ToString
                                         End If
-                                        Dim n4 As String = New String(c1)
+                                        Dim n4 As String = d1
                                         ' bayad raghm mostadie ra dar adadbandi gharar dahi
                                         sl(i1 - 1) = cl
-                                        PNR = "Num1 is Not a Prime Number!" + vbNewLine + "You can divide it to" + n4
+                                        PNR = "Num1 is Not a Prime Number!" + vbNewLine + "You can divide it to " + n4
                                         Exit Function
                                     End If
                                 End If
@@ -406,7 +411,7 @@ Partial Public Class Form1
                         Else
                             If Val(n5(n5l - i1)) = Val(n1(m5 - i1)) Then
                                 n2l = n2l + 1
-                                If i1 = 2 Then
+                                If n2l = 1 Then
                                     cl = i2.ToString
                                     cl = cl + i3.ToString
                                 Else
