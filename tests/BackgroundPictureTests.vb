@@ -25,7 +25,7 @@ Public Class BackgroundPictureTests
                    End Using
                    f.BackgroundToolStripMenuItem.PerformClick()
                    d = EVDAZA.My.MyProject.Forms.Dialog5
-                   Dim opened = Ui.Answer("Open", Sub(shown) DirectCast(GetType(FileDialog).GetField("fileNameComboBox", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(d.OpenFileDialog1), ComboBox).Text = picture)
+                   Dim opened = Ui.Answer("Open", Ui.TypePath(d.OpenFileDialog1, picture))
                    d.Browse_Button.PerformClick()
                    opened.Wait()
                    d.OK_Button.PerformClick()

@@ -1,14 +1,6 @@
 Imports System.IO
 
 Public Class ExportImportTests
-    ''' <summary>Types a path into a file dialog's name box, as a user does before Save or Open.</summary>
-    Private Shared Function TypePath(dialog As FileDialog, path As String) As Action(Of Form)
-        Return Sub(shown)
-                   Dim box = DirectCast(GetType(FileDialog).GetField("fileNameComboBox", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(dialog), ComboBox)
-                   box.Text = path
-               End Sub
-    End Function
-
     <Fact>
     Public Sub ExportWritesTheChosenBoxToAFile()
         Ui.Run(Sub()
@@ -17,7 +9,7 @@ Public Class ExportImportTests
                    f.RichTextBox3.Text = "3628800"
                    f.ExportToolStripMenuItem.PerformClick()
                    Dim d = EVDAZA.My.MyProject.Forms.Dialog2
-                   Dim saved = Ui.Answer("Save", TypePath(d.SaveFileDialog1, target))
+                   Dim saved = Ui.Answer("Save", Ui.TypePath(d.SaveFileDialog1, target))
                    d.OK_Button.PerformClick()
                    saved.Wait()
                    Assert.Equal("3628800", File.ReadAllText(target))
@@ -35,7 +27,7 @@ Public Class ExportImportTests
                    f.ImportToolStripMenuItem.PerformClick()
                    Dim d = EVDAZA.My.MyProject.Forms.Dialog4
                    d.RadioButton2.Checked = True
-                   Dim opened = Ui.Answer("Open", TypePath(d.OpenFileDialog1, source))
+                   Dim opened = Ui.Answer("Open", Ui.TypePath(d.OpenFileDialog1, source))
                    d.OK_Button.PerformClick()
                    opened.Wait()
                    Assert.Equal("123456789", f.RichTextBox2.Text)

@@ -151,6 +151,14 @@ Public Module Ui
         End SyncLock
     End Function
 
+    ''' <summary>Types a path into a file dialog's name box, as a user does before Save or Open.</summary>
+    Public Function TypePath(dialog As FileDialog, path As String) As Action(Of Form)
+        Return Sub(shown)
+                   Dim box = DirectCast(GetType(FileDialog).GetField("fileNameComboBox", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(dialog), ComboBox)
+                   box.Text = path
+               End Sub
+    End Function
+
     ''' <summary>Delivers a mouse click to a box, which is how the keypad learns its target.</summary>
     Public Sub ClickBox(box As Control)
         Dim args As New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)
