@@ -37,7 +37,12 @@ Public Module Ui
                          done.Set()
                      End Try
                  End Sub)
-        If Not done.Wait(TimeSpan.FromMinutes(1)) Then Throw New TimeoutException("test hangs")
+        Dim sw = Stopwatch.StartNew()
+        Do Until done.Wait(100)
+            ' Without a display the thread dies at its first message loop; later tests fail at once.
+            If Not UiThread.IsAlive Then Throw New InvalidOperationException("the UI thread has ended")
+            If sw.Elapsed.TotalMinutes > 1 Then Throw New TimeoutException("test hangs")
+        Loop
         If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
     End Sub
 
