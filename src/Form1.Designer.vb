@@ -317,7 +317,6 @@ Partial Class Form1
         Me.CheckBox3.TabIndex = 8
         Me.CheckBox3.Text = "Negative"
         Me.CheckBox3.UseVisualStyleBackColor = True
-        Me.CheckBox3.Visible = False
         '
         'CheckBox4
         '

@@ -17,6 +17,7 @@ Public Class MainWindowTests
                    Dim f = Ui.Start()
                    Assert.Equal("8", Calc(f, f.Button1, "5", "3"))
                    Assert.True(f.CheckBox3.Visible)
+                   Assert.False(f.CheckBox3.InvokeRequired)
                    Assert.Equal("-8", Calc(f, f.Button1, "5", "3", True, True))
                    Assert.Equal("-2", Calc(f, f.Button1, "5", "3", True, False))
                    Assert.Equal("2", Calc(f, f.Button1, "3", "5", True, False))
