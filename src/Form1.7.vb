@@ -280,6 +280,7 @@ Partial Public Class Form1
     Private Sub RichTextBox1_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles RichTextBox1.TextChanged
         If RichTextBox1.Text.Length = 0 Then
             RichTextBox1.Text = "0"
+            RichTextBox1.SelectionStart = RichTextBox1.Text.Length
         Else
             Dim smallst1 As String
             Dim pdum As Integer
@@ -309,8 +310,10 @@ Partial Public Class Form1
                 Next
                 smallst1 = New String(MyChars)
                 ' Assigning Text raises TextChanged again, so this handler also runs on its own
-                ' output.
+                ' output. It also puts the caret at the start, so it is put back at the end,
+                ' where the next typed character belongs.
                 RichTextBox1.Text = smallst1
+                RichTextBox1.SelectionStart = RichTextBox1.Text.Length
             End If
         End If
         Dim LN1 As String

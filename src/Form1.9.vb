@@ -261,11 +261,13 @@ Partial Public Class Form1
 
     ''' <summary>
     ''' Keeps RichTextBox2 from staying empty and drops leading zeros. Each assignment to Text in
-    ''' here raises this handler again.
+    ''' here raises this handler again and puts the caret at the start, so the caret is put back
+    ''' at the end, where the next typed character belongs.
     ''' </summary>
     Private Sub RichTextBox2_TextChanged(sender As System.Object, e As System.EventArgs) Handles RichTextBox2.TextChanged
         If RichTextBox2.Text.Length = 0 Then
             RichTextBox2.Text = "0"
+            RichTextBox2.SelectionStart = RichTextBox2.Text.Length
         Else
             Dim str As String
             Dim fg As String = RichTextBox2.Text
@@ -292,6 +294,7 @@ Partial Public Class Form1
                 Next
                 str = New String(b)
                 RichTextBox2.Text = str
+                RichTextBox2.SelectionStart = RichTextBox2.Text.Length
             End If
 
         End If

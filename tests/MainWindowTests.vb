@@ -113,6 +113,29 @@ Public Class MainWindowTests
                End Sub)
     End Sub
 
+    ''' <summary>Types at the caret, a character at a time, as the keyboard does.</summary>
+    Private Shared Sub Type(box As RichTextBox, keys As String)
+        For Each key In keys
+            box.SelectedText = key
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub TypingOverADroppedZeroKeepsTheOrder()
+        Ui.Run(Sub()
+                   Dim f = Ui.Start()
+                   f.RichTextBox1.SelectionStart = 1
+                   Type(f.RichTextBox1, "12.5")
+                   f.RichTextBox2.SelectAll()
+                   Type(f.RichTextBox2, "0.5")
+                   Assert.Equal({"12.5", ".5"}, {f.RichTextBox1.Text, f.RichTextBox2.Text})
+                   f.RichTextBox2.SelectAll()
+                   f.RichTextBox2.SelectedText = ""
+                   Type(f.RichTextBox2, "7")
+                   Assert.Equal("7", f.RichTextBox2.Text)
+               End Sub)
+    End Sub
+
     <Fact>
     Public Sub KeypadWritesIntoTheBoxLastClicked()
         Ui.Run(Sub()
