@@ -13,6 +13,13 @@ Public Class Dialog5
     End Sub
 
     ''' <summary>
+    ''' Selects the built-in choice when a picture is picked in the list.
+    ''' </summary>
+    Private Sub ComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox1.SelectedIndexChanged
+        RadioButton2.Checked = True
+    End Sub
+
+    ''' <summary>
     ''' Applies the choice to Form1 as Form1_Load does (built-ins tile, a file stretches, none
     ''' clears) and writes Pro.txt in the layout Form1_Load reads: line 2 the kind (0 none, 1
     ''' built-in, 2 file), line 3 the built-in's number 1-8, line 4 the file's path.

@@ -9,7 +9,6 @@ Public Class BackgroundPictureTests
                    Dim f = Ui.Start()
                    f.BackgroundToolStripMenuItem.PerformClick()
                    Dim d = EVDAZA.My.MyProject.Forms.Dialog5
-                   d.RadioButton2.Checked = True
                    d.ComboBox1.SelectedItem = "old_mathematics__2X"
                    d.OK_Button.PerformClick()
                    Assert.Equal(ImageLayout.Tile, f.BackgroundImageLayout)
