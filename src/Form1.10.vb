@@ -21,14 +21,14 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub Button26_Click(sender As Object, e As EventArgs) Handles Button26.Click
         If req1 = 1 Then
-            ' An empty field is seeded with "0" so dd is at least 1 and the array bound dd - 1 is
-            ' never negative.
+            ' An empty field is seeded with "0" so dd is at least 1 and the array bound dd - 2 is
+            ' at least -1, an empty array.
             If RichTextBox1.Text.Length = 0 Then
                 RichTextBox1.Text = "0"
             End If
             Dim dd As Integer = RichTextBox1.Text.Length
             Dim cc As String = RichTextBox1.Text
-            Dim Delete(dd - 1) As Char
+            Dim Delete(dd - 2) As Char
             Dim i1 As Integer
             ' Copies the first dd - 1 characters. For "12", dd = 2 and only index 0 is copied.
             For i1 = 1 To dd - 1 Step 1
@@ -41,7 +41,7 @@ Partial Public Class Form1
             End If
             Dim dd As Integer = RichTextBox2.Text.Length
             Dim cc As String = RichTextBox2.Text
-            Dim Delete(dd - 1) As Char
+            Dim Delete(dd - 2) As Char
             Dim i1 As Integer
             For i1 = 1 To dd - 1 Step 1
                 Delete(i1 - 1) = cc(i1 - 1)
@@ -70,7 +70,7 @@ Partial Public Class Form1
             End If
             ' Layout example: for "C:\App", dd = 6 and e1 = 1. The folder fills 0 to 5, the
             ' backslash goes to 6 and "Help.pdf" fills 7 to 14.
-            Dim qw(dd + 8 + e1) As Char
+            Dim qw(dd + 7 + e1) As Char
             qw(dd + 8 + e1 - 1) = "f"c
             qw(dd + 8 + e1 - 2) = "d"c
             qw(dd + 8 + e1 - 3) = "p"c

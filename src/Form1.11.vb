@@ -25,7 +25,7 @@ Partial Public Class Form1
         If RichtxtboxInput.Chars(RichtxtText1 - 1) = "." Then
 
 
-            Dim TempChar As Char() = New Char(RichtxtText1 - 1) {}
+            Dim TempChar As Char() = New Char(RichtxtText1 - 2) {}
 
             For loop1 As Integer = 1 To RichtxtText1 - 1
 

@@ -59,7 +59,7 @@ Partial Public Class Form1
             ' A trailing "." is rewritten before the checks, so the dot and character counts below
             ' run on the rewritten text.
             If str1(len1 - 1) = "." Then
-                ReDim MyChars(len1 - 1)
+                ReDim MyChars(len1 - 2)
                 For t1 = 1 To len1 - 1
                     MyChars(t1 - 1) = str1(t1 - 1)
                 Next
@@ -91,7 +91,7 @@ Partial Public Class Form1
             str2 = RichTextBox2.Text
             len2 = str2.Length
             If str2(len2 - 1) = "." Then
-                ReDim MyChars2(len2 - 1)
+                ReDim MyChars2(len2 - 2)
                 For t2 = 1 To len2 - 1
                     MyChars2(t2 - 1) = str2(t2 - 1)
                 Next
@@ -301,10 +301,10 @@ Partial Public Class Form1
             Next
             ' n counts the leading "0" characters ahead of the last character, so a lone "0"
             ' stays. The loop copies the remaining pdum - n
-            ' characters from the end backwards into the front of MyChars; for "0012", n = 2 and
+            ' characters from the end backwards into MyChars; for "0012", n = 2 and
             ' "12" goes into MyChars(0) and MyChars(1).
             If Not n = 0 Then
-                ReDim MyChars(pdum - n)
+                ReDim MyChars(pdum - n - 1)
                 For t = 1 To pdum - n
                     MyChars(pdum - n - t) = str(pdum - t)
                 Next
@@ -462,7 +462,7 @@ Partial Public Class Form1
         ' separator. For a 6-character directory, the separator goes at index 6 and "Help.pdf" at
         ' indices 7 to 14.
         If PP(YY - 1) = "\" Then NN = 0 Else NN = 1
-        ReDim TPP(YY + 8 + NN)
+        ReDim TPP(YY + 7 + NN)
         TPP(YY + 8 + NN - 1) = "f"
         TPP(YY + 8 + NN - 2) = "d"
         TPP(YY + 8 + NN - 3) = "p"

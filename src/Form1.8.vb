@@ -20,7 +20,7 @@ Partial Public Class Form1
                 '' Remove unwanted "." at the end:
                 Dim le As Integer = str.Length
                 If CStr(str.Chars((le - 1))) = "." Then
-                    Dim chars(le - 1) As Char
+                    Dim chars(le - 2) As Char
                     For le2 = 1 To le - 1
                         chars(le2 - 1) = str.Chars((le2 - 1))
                     Next
@@ -57,7 +57,7 @@ Partial Public Class Form1
                 Dim str2 As String = RichTextBox2.Text
                 Dim le3 As Integer = str2.Length
                 If CStr(str2.Chars((le3 - 1))) = "." Then
-                    Dim chars(le3 - 1) As Char
+                    Dim chars(le3 - 2) As Char
                     For le4 = 1 To le3 - 1
                         chars(le4 - 1) = str2.Chars((le4 - 1))
                     Next
@@ -134,7 +134,7 @@ Partial Public Class Form1
                 '' Remove unwanted "." at the end:
                 Dim le5 As Integer = str3.Length
                 If CStr(str3.Chars((le5 - 1))) = "." Then
-                    Dim chars(le5 - 1) As Char
+                    Dim chars(le5 - 2) As Char
                     For le6 = 1 To le5 - 1
                         chars(le6 - 1) = str3.Chars((le6 - 1))
                     Next
@@ -171,7 +171,7 @@ Partial Public Class Form1
                 Dim str4 As String = RichTextBox2.Text
                 Dim le7 As Integer = str4.Length
                 If CStr(str4.Chars((le7 - 1))) = "." Then
-                    Dim chars(le7 - 1) As Char
+                    Dim chars(le7 - 2) As Char
                     For le8 = 1 To le7 - 1
                         chars(le8 - 1) = str4.Chars((le8 - 1))
                     Next
@@ -248,7 +248,7 @@ Partial Public Class Form1
                 '' Remove unwanted "." at the end:
                 Dim le9 As Integer = str5.Length
                 If CStr(str5.Chars((le9 - 1))) = "." Then
-                    Dim chars(le9 - 1) As Char
+                    Dim chars(le9 - 2) As Char
                     For le10 = 1 To le9 - 1
                         chars(le10 - 1) = str5.Chars((le10 - 1))
                     Next
@@ -285,7 +285,7 @@ Partial Public Class Form1
                 Dim str6 As String = RichTextBox2.Text
                 Dim le11 As Integer = str6.Length
                 If CStr(str6.Chars((le11 - 1))) = "." Then
-                    Dim chars(le11 - 1) As Char
+                    Dim chars(le11 - 2) As Char
                     For le12 = 1 To le11 - 1
                         chars(le12 - 1) = str6.Chars((le12 - 1))
                     Next
@@ -350,7 +350,7 @@ Partial Public Class Form1
             '' Remove unwanted "." at the end:
             Dim le12 As Integer = str7.Length
             If CStr(str7.Chars((le12 - 1))) = "." Then
-                Dim chars(le12 - 1) As Char
+                Dim chars(le12 - 2) As Char
                 For le13 = 1 To le12 - 1
                     chars(le13 - 1) = str7.Chars((le13 - 1))
                 Next
@@ -387,7 +387,7 @@ Partial Public Class Form1
             Dim str8 As String = RichTextBox2.Text
             Dim le14 As Integer = str8.Length
             If CStr(str8.Chars((le14 - 1))) = "." Then
-                Dim chars(le14 - 1) As Char
+                Dim chars(le14 - 2) As Char
                 For le15 = 1 To le14 - 1
                     chars(le15 - 1) = str8.Chars((le15 - 1))
                 Next
@@ -455,7 +455,7 @@ Partial Public Class Form1
                 '' Remove unwanted "." at the end:
                 Dim le14 As Integer = str8.Length
                 If CStr(str8.Chars((le14 - 1))) = "." Then
-                    Dim chars(le14 - 1) As Char
+                    Dim chars(le14 - 2) As Char
                     For le15 = 1 To le14 - 1
                         chars(le15 - 1) = str8.Chars((le15 - 1))
                     Next
@@ -492,7 +492,7 @@ Partial Public Class Form1
                 Dim str9 As String = RichTextBox2.Text
                 Dim le16 As Integer = str9.Length
                 If CStr(str9.Chars((le16 - 1))) = "." Then
-                    Dim chars(le16 - 1) As Char
+                    Dim chars(le16 - 2) As Char
                     For le17 = 1 To le16 - 1
                         chars(le17 - 1) = str9.Chars((le17 - 1))
                     Next
@@ -619,7 +619,7 @@ Partial Public Class Form1
                 '' Remove unwanted "." at the end:
                 Dim le16 As Integer = str9.Length
                 If CStr(str9.Chars((le16 - 1))) = "." Then
-                    Dim chars(le16 - 1) As Char
+                    Dim chars(le16 - 2) As Char
                     For le17 = 1 To le16 - 1
                         chars(le17 - 1) = str9.Chars((le17 - 1))
                     Next
@@ -656,7 +656,7 @@ Partial Public Class Form1
                 Dim str10 As String = RichTextBox2.Text
                 Dim le18 As Integer = str10.Length
                 If CStr(str10.Chars((le18 - 1))) = "." Then
-                    Dim chars(le18 - 1) As Char
+                    Dim chars(le18 - 2) As Char
                     For le19 = 1 To le18 - 1
                         chars(le19 - 1) = str10.Chars((le19 - 1))
                     Next
@@ -704,7 +704,7 @@ Partial Public Class Form1
                 '' Remove unwanted "." at the end:
                 Dim le17 As Integer = str10.Length
                 If CStr(str10.Chars((le17 - 1))) = "." Then
-                    Dim chars(le17 - 1) As Char
+                    Dim chars(le17 - 2) As Char
                     For le18 = 1 To le17 - 1
                         chars(le18 - 1) = str10.Chars((le18 - 1))
                     Next
@@ -741,7 +741,7 @@ Partial Public Class Form1
                 Dim str11 As String = RichTextBox2.Text
                 Dim le19 As Integer = str11.Length
                 If CStr(str11.Chars((le19 - 1))) = "." Then
-                    Dim chars(le19 - 1) As Char
+                    Dim chars(le19 - 2) As Char
                     For le20 = 1 To le19 - 1
                         chars(le20 - 1) = str11.Chars((le20 - 1))
                     Next
@@ -789,7 +789,7 @@ Partial Public Class Form1
                 '' Remove unwanted "." at the end:
                 Dim le18 As Integer = str11.Length
                 If CStr(str11.Chars((le18 - 1))) = "." Then
-                    Dim chars(le18 - 1) As Char
+                    Dim chars(le18 - 2) As Char
                     For le19 = 1 To le18 - 1
                         chars(le19 - 1) = str11.Chars((le19 - 1))
                     Next
@@ -826,7 +826,7 @@ Partial Public Class Form1
                 Dim str12 As String = RichTextBox2.Text
                 Dim le20 As Integer = str12.Length
                 If CStr(str12.Chars((le20 - 1))) = "." Then
-                    Dim chars(le20 - 1) As Char
+                    Dim chars(le20 - 2) As Char
                     For le21 = 1 To le20 - 1
                         chars(le21 - 1) = str12.Chars((le21 - 1))
                     Next
@@ -901,7 +901,7 @@ Partial Public Class Form1
                 '' Remove unwanted "." at the end:
                 Dim le20 As Integer = str14.Length
                 If CStr(str14.Chars((le20 - 1))) = "." Then
-                    Dim chars(le20 - 1) As Char
+                    Dim chars(le20 - 2) As Char
                     For le21 = 1 To le20 - 1
                         chars(le21 - 1) = str14.Chars((le21 - 1))
                     Next
@@ -938,7 +938,7 @@ Partial Public Class Form1
                 Dim str15 As String = RichTextBox2.Text
                 Dim le22 As Integer = str15.Length
                 If CStr(str15.Chars((le22 - 1))) = "." Then
-                    Dim chars(le22 - 1) As Char
+                    Dim chars(le22 - 2) As Char
                     For le23 = 1 To le22 - 1
                         chars(le23 - 1) = str15.Chars((le23 - 1))
                     Next

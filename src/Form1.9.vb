@@ -194,9 +194,9 @@ Partial Public Class Form1
             len = RichTextBox1.Text.Length
             Dim fg As String
             fg = RichTextBox1.Text
-            ' b has len + 2 slots because its upper bound is len + 1. The two loops write only
-            ' slots 0 through len.
-            Dim b(len + 1) As Char
+            ' b has len + 1 slots because its upper bound is len. The two loops write all of
+            ' them, slots 0 through len.
+            Dim b(len) As Char
             For i = 1 To len + 1
                 b(i - 1) = "0"
             Next i
@@ -208,7 +208,7 @@ Partial Public Class Form1
                     ' fg.Chars(len - ii) walks the old text from its last character down to its
                     ' first, while b is filled from slot len - 1 down to 0. The old text therefore
                     ' lands in front of the new digit. With "12" and key 1: b(2) = "1", b(1) =
-                    ' "2", b(0) = "1", so the leading slots read "121".
+                    ' "2", b(0) = "1", so b reads "121".
                     b(len + 1 - i) = fg.Chars(len - ii)
                     ii = ii + 1
                 End If
@@ -229,7 +229,7 @@ Partial Public Class Form1
             len = RichTextBox2.Text.Length
             Dim fg As String
             fg = RichTextBox2.Text
-            Dim b(len + 1) As Char
+            Dim b(len) As Char
             For i = 1 To len + 1
                 b(i - 1) = "0"
             Next i
@@ -288,7 +288,7 @@ Partial Public Class Form1
 
                 ' Copies the characters after the j leading zeros, keeping their order. For
                 ' "007.5": len = 5, j = 2, and b(0), b(1), b(2) receive "7", ".", "5".
-                Dim b(len - j) As Char
+                Dim b(len - j - 1) As Char
                 For i As Integer = 1 To len - j
                     b(len - j - i) = fg.Chars(len - i)
                 Next
@@ -320,7 +320,7 @@ Partial Public Class Form1
             len = RichTextBox1.Text.Length
             Dim fg As String
             fg = RichTextBox1.Text
-            Dim b(len + 1) As Char
+            Dim b(len) As Char
             For i = 1 To len + 1
                 b(i - 1) = "0"
             Next i
@@ -346,7 +346,7 @@ Partial Public Class Form1
             len = RichTextBox2.Text.Length
             Dim fg As String
             fg = RichTextBox2.Text
-            Dim b(len + 1) As Char
+            Dim b(len) As Char
             For i = 1 To len + 1
                 b(i - 1) = "0"
             Next i
@@ -379,7 +379,7 @@ Partial Public Class Form1
             len = RichTextBox1.Text.Length
             Dim fg As String
             fg = RichTextBox1.Text
-            Dim b(len + 1) As Char
+            Dim b(len) As Char
             For i = 1 To len + 1
                 b(i - 1) = "0"
             Next i
@@ -405,7 +405,7 @@ Partial Public Class Form1
             len = RichTextBox2.Text.Length
             Dim fg As String
             fg = RichTextBox2.Text
-            Dim b(len + 1) As Char
+            Dim b(len) As Char
             For i = 1 To len + 1
                 b(i - 1) = "0"
             Next i
@@ -482,7 +482,7 @@ Partial Public Class Form1
             len = RichTextBox1.Text.Length
             Dim fg As String
             fg = RichTextBox1.Text
-            Dim b(len + 1) As Char
+            Dim b(len) As Char
             For i = 1 To len + 1
                 b(i - 1) = "0"
             Next i
@@ -508,7 +508,7 @@ Partial Public Class Form1
             len = RichTextBox2.Text.Length
             Dim fg As String
             fg = RichTextBox2.Text
-            Dim b(len + 1) As Char
+            Dim b(len) As Char
             For i = 1 To len + 1
                 b(i - 1) = "0"
             Next i
@@ -541,7 +541,7 @@ Partial Public Class Form1
             len = RichTextBox1.Text.Length
             Dim fg As String
             fg = RichTextBox1.Text
-            Dim b(len + 1) As Char
+            Dim b(len) As Char
             For i = 1 To len + 1
                 b(i - 1) = "0"
             Next i
@@ -567,7 +567,7 @@ Partial Public Class Form1
             len = RichTextBox2.Text.Length
             Dim fg As String
             fg = RichTextBox2.Text
-            Dim b(len + 1) As Char
+            Dim b(len) As Char
             For i = 1 To len + 1
                 b(i - 1) = "0"
             Next i
@@ -600,7 +600,7 @@ Partial Public Class Form1
             len = RichTextBox1.Text.Length
             Dim fg As String
             fg = RichTextBox1.Text
-            Dim b(len + 1) As Char
+            Dim b(len) As Char
             For i = 1 To len + 1
                 b(i - 1) = "0"
             Next i
@@ -626,7 +626,7 @@ Partial Public Class Form1
             len = RichTextBox2.Text.Length
             Dim fg As String
             fg = RichTextBox2.Text
-            Dim b(len + 1) As Char
+            Dim b(len) As Char
             For i = 1 To len + 1
                 b(i - 1) = "0"
             Next i
@@ -658,7 +658,7 @@ Partial Public Class Form1
             len = RichTextBox1.Text.Length
             Dim fg As String
             fg = RichTextBox1.Text
-            Dim b(len + 1) As Char
+            Dim b(len) As Char
             For i = 1 To len + 1
                 b(i - 1) = "0"
             Next i
@@ -684,7 +684,7 @@ Partial Public Class Form1
             len = RichTextBox2.Text.Length
             Dim fg As String
             fg = RichTextBox2.Text
-            Dim b(len + 1) As Char
+            Dim b(len) As Char
             For i = 1 To len + 1
                 b(i - 1) = "0"
             Next i
@@ -716,7 +716,7 @@ Partial Public Class Form1
             len = RichTextBox1.Text.Length
             Dim fg As String
             fg = RichTextBox1.Text
-            Dim b(len + 1) As Char
+            Dim b(len) As Char
             For i = 1 To len + 1
                 b(i - 1) = "0"
             Next i
@@ -742,7 +742,7 @@ Partial Public Class Form1
             len = RichTextBox2.Text.Length
             Dim fg As String
             fg = RichTextBox2.Text
-            Dim b(len + 1) As Char
+            Dim b(len) As Char
             For i = 1 To len + 1
                 b(i - 1) = "0"
             Next i
@@ -775,7 +775,7 @@ Partial Public Class Form1
             len = RichTextBox1.Text.Length
             Dim fg As String
             fg = RichTextBox1.Text
-            Dim b(len + 1) As Char
+            Dim b(len) As Char
             For i = 1 To len + 1
                 b(i - 1) = "0"
             Next i
@@ -801,7 +801,7 @@ Partial Public Class Form1
             len = RichTextBox2.Text.Length
             Dim fg As String
             fg = RichTextBox2.Text
-            Dim b(len + 1) As Char
+            Dim b(len) As Char
             For i = 1 To len + 1
                 b(i - 1) = "0"
             Next i
@@ -832,7 +832,7 @@ Partial Public Class Form1
             len = RichTextBox1.Text.Length
             Dim fg As String
             fg = RichTextBox1.Text
-            Dim b(len + 1) As Char
+            Dim b(len) As Char
             For i = 1 To len + 1
                 b(i - 1) = "0"
             Next i
@@ -858,7 +858,7 @@ Partial Public Class Form1
             len = RichTextBox2.Text.Length
             Dim fg As String
             fg = RichTextBox2.Text
-            Dim b(len + 1) As Char
+            Dim b(len) As Char
             For i = 1 To len + 1
                 b(i - 1) = "0"
             Next i
@@ -891,7 +891,7 @@ Partial Public Class Form1
             len = RichTextBox1.Text.Length
             Dim fg As String
             fg = RichTextBox1.Text
-            Dim b(len + 1) As Char
+            Dim b(len) As Char
             For i = 1 To len + 1
                 b(i - 1) = "0"
             Next i
@@ -917,7 +917,7 @@ Partial Public Class Form1
             len = RichTextBox2.Text.Length
             Dim fg As String
             fg = RichTextBox2.Text
-            Dim b(len + 1) As Char
+            Dim b(len) As Char
             For i = 1 To len + 1
                 b(i - 1) = "0"
             Next i
