@@ -294,10 +294,14 @@ Partial Public Class Form1
         If IsAvailable = True Then
             All.WorkerSupportsCancellation = True
             All.CancelAsync()
-            ' kk1 = 9 is set just before the worker starts. Unlike the button handlers, this path
-            ' does not check IsBusy first.
-            kk1 = 9
-            All.RunWorkerAsync()
+            ' kk1 = 9 is set just before the worker starts, and only when no job is running, as
+            ' the button handlers do.
+            If All.IsBusy = False Then
+                kk1 = 9
+                All.RunWorkerAsync()
+            Else
+                MessageBox.Show("A process is running. Please wait!", "Warning", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            End If
         Else
             MessageBox.Show("Network is not available. Please try again later.E000", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End If

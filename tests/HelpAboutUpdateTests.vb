@@ -62,4 +62,19 @@ Public Class HelpAboutUpdateTests
                End Sub)
         File.Delete(Path.Combine(ProgramFolder, "UPD.txt"))
     End Sub
+
+    <Fact>
+    Public Sub UpdateWaitsForARunningJob()
+        Ui.Run(Sub()
+                   Dim f = Ui.Start()
+                   f.RichTextBox1.Text = "1"
+                   f.RichTextBox2.Text = "2"
+                   Dim told = Ui.Answer("OK")
+                   f.Button1.PerformClick()
+                   f.UpdateToolStripMenuItem.PerformClick()
+                   Assert.Contains("A process is running. Please wait!", told.Result)
+                   Ui.WaitFor(Function() f.Button1.Enabled AndAlso Not f.All.IsBusy)
+                   Assert.Equal("3", f.RichTextBox3.Text)
+               End Sub)
+    End Sub
 End Class
