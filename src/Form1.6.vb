@@ -322,14 +322,14 @@ Partial Public Class Form1
             c4(cl2 - 1) = "0"
 
         Next
-        If n1 = "0" Then
+        If n1 = "0" Or n1 = "1" Then
             PNR = "Num1 is Not a Prime Number!"
-        ElseIf n1 = "1" Or n1 = "2" Or n1 = "3" Or n1 = "5" Or n1 = "7" Then
+        ElseIf n1 = "2" Or n1 = "3" Or n1 = "5" Or n1 = "7" Then
             ' One digit leaves the search below no place to fit, so these are answered here.
             PNR = "Num1 is a Prime Number!"
         ElseIf n1 = "9" Then
             PNR = "Num1 is Not a Prime Number" + vbNewLine + "You can divide it to 3"
-        ElseIf n1(m5 - 1) = "2" Or n1(m5 - 1) = "4" Or n1(m5 - 1) = "6" Or n1(m5 - 1) = "8" Then
+        ElseIf n1(m5 - 1) = "0" Or n1(m5 - 1) = "2" Or n1(m5 - 1) = "4" Or n1(m5 - 1) = "6" Or n1(m5 - 1) = "8" Then
             PNR = "Num1 is Not a Prime Number" + vbNewLine + "You can divide it to 2"
         ElseIf n1(m5 - 1) = "5" Then
             PNR = "Num1 is Not a Prime Number" + vbNewLine + "You can divide it to 5"

@@ -32,6 +32,7 @@ Public Class PrimeCheckTests
                    Assert.Equal("Num1 is a Prime Number!", verdict("29"))
                    Assert.Equal("Num1 is Not a Prime Number! You can divide it to 37", verdict("1369"))
                    Assert.Equal("Num1 is Not a Prime Number You can divide it to 2", verdict("24"))
+                   Assert.Equal("Num1 is Not a Prime Number You can divide it to 2", verdict("10"))
                    Assert.Equal("Num1 is Not a Prime Number You can divide it to 5", verdict("35"))
                    Assert.Equal("Num1 is a Prime Number!", verdict("2"))
                    Assert.Equal("Num1 is a Prime Number!", verdict("5"))
