@@ -460,7 +460,7 @@ Partial Public Class Form1
             RichTextBox9.Text = nc1 - 1
             RichTextBox12.Text = X
             RichTextBox9.Text = xnR(RichTextBox12.Text, RichTextBox9.Text)
-            RichTextBox8.Text = nc1 - 1
+            RichTextBox8.Text = nc1
             If RichTextBox8.Text = "0" Or RichTextBox9.Text = "0" Then
                 MulTmp = "0"
             Else

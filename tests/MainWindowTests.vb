@@ -78,6 +78,7 @@ Public Class MainWindowTests
                    Assert.Equal("1024", Calc(f, f.Button24, "2", "10"))
                    Assert.Equal("3", Calc(f, f.Button25, "27", "3"))
                    Assert.Equal("2", Calc(f, f.Button31, "17", "5"))
+                   Assert.InRange(Val(f.sqnR0("16", 2)), 3.99, 4.01)
                    f.RichTextBox2.Text = "12"
                    Assert.Contains("between 1-9", Ui.ClickAndAnswer(f, f.Button25, "OK"))
                    Assert.Equal("2", f.RichTextBox3.Text)
