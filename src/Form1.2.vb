@@ -146,10 +146,10 @@ Partial Public Class Form1
             End If
         Next iL
         TrimDown = 0
-        For iL = 1 To n + 1
+        For iL = 1 To n
             ' The leading scan stops at the first nonzero digit or at '.', since Val of a
-            ' non-digit Char is 0. A zero just before '.' is therefore dropped as well: "0.5"
-            ' becomes ".5".
+            ' non-digit Char is 0, and before the last slot, so a zero sum keeps its "0". A zero
+            ' just before '.' is therefore dropped as well: "0.5" becomes ".5".
             If Not (Val(tempNum(iL - 1)) < 1 And Not (tempNum(iL - 1) = ".")) Then
                 Exit For
             End If

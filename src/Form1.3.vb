@@ -111,9 +111,9 @@ Partial Public Class Form1
             Next
         End If
         ' Leading zeros are dropped up to the first nonzero digit or the point, so results below
-        ' one start with ".".
+        ' one start with ".", and never the last place, so a zero product keeps its "0".
         indr = 0
-        For i = 1 To lvres + cal
+        For i = 1 To lvres + cal - 1
             If Val(rvres(i - 1)) >= 1 Or rvres(i - 1) = "." Then
                 Exit For
             Else

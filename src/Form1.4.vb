@@ -27,6 +27,8 @@ Partial Public Class Form1
         digitafloat = 0
 
         Dim aux0 As String '''''''main value but in which the separator is deleted
+        ' Zeros ahead of the separator carry no digit, so "0.5" is divided as ".5".
+        If n2.TrimStart("0"c).StartsWith(".") Then n2 = n2.TrimStart("0"c)
         ' digitafloat counts characters before the first "." in n2. It is 0 when n2 starts with
         ' the separator and n2.Length when there is none.
         For naux = 1 To n2.Length

@@ -38,6 +38,12 @@ Public Class MainWindowTests
                    Assert.Equal("-3.5", Calc(f, f.Button4, "7", "2", False, True))
                    Assert.Equal("3.5", Calc(f, f.Button4, "7", "2"))
                    Assert.Equal("NaN", Calc(f, f.Button4, "7", "0"))
+                   ' The routines behind the buttons keep a zero result's digit and read a
+                   ' divisor's zero ahead of the separator.
+                   Dim digits = Function(o As Object) New String(DirectCast(o, Char())).TrimEnd(Chr(0))
+                   Assert.Equal("0", digits(f.SumR("0", "0")))
+                   Assert.Equal("0", digits(f.mulR("0", "5")))
+                   Assert.Equal("2", CStr(f.divR("1", "0.5")))
                End Sub)
     End Sub
 
