@@ -267,8 +267,8 @@ Partial Public Class Form1
     ' مانند 02 برای 2
     Public Function CutR(ByVal n1 As String)
         ' Drops the first two characters, the leading pair: "123456" becomes "3456". When one pair
-        ' is left the result is "0", the empty mark PNR tests for. A one-character input gives an
-        ' empty result.
+        ' is left the result is "0", the empty mark PNR tests for. PNR's lists hold whole pairs,
+        ' so the input is never one character long.
         Dim n1l As Integer = n1.Length
         Dim v1 As Integer
         If n1l = 2 Then
