@@ -3,15 +3,15 @@ Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Operation number stored by Button1 to Button6 (1 to 6) just before the background worker is
-    ''' started.
+    ''' Operation number stored just before the background worker is started: 1 to 6 by Button1 to
+    ''' Button6, 7 by X^n, 8 by n-th root, 9 by Help > Update and 10 by Mod.
     ''' </summary>
-    Dim kk1 As Integer
+    Dim operation As Integer
     ''' <summary>
-    ''' Records which box was last clicked: 1 for RichTextBox1, 3 for RichTextBox3; the form starts
-    ''' with 1.
+    ''' Records which box was last clicked: 1 for RichTextBox1, 2 for RichTextBox2, 3 for
+    ''' RichTextBox3; the form starts with 1.
     ''' </summary>
-    Dim req1 As Integer
+    Dim selectedBox As Integer
     Friend WithEvents Button1 As System.Windows.Forms.Button
     Friend WithEvents Button2 As System.Windows.Forms.Button
     Friend WithEvents Button3 As System.Windows.Forms.Button
@@ -150,7 +150,7 @@ Partial Public Class Form1
         If All.IsBusy = False Then
             ' Set before RunWorkerAsync so the value is in place when the job starts; each of
             ' Button1 to Button6 stores its own number, 1 to 6.
-            kk1 = 1
+            operation = 1
             All.RunWorkerAsync()
         Else
             MessageBox.Show("A process is running. Please wait!", "Warning", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -173,7 +173,7 @@ Partial Public Class Form1
             RichTextBox2.Text = 0
         End If
 
-        req1 = 1
+        selectedBox = 1
         ' The program's own version, major.minor as the build file sets it, for the update check.
         Version = Val(My.Application.Info.Version.ToString(2))
 
@@ -272,10 +272,10 @@ Partial Public Class Form1
     Private Sub RichTextBox1_ContextMenuChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles RichTextBox1.ContextMenuChanged
     End Sub
     Private Sub RichTextBox1_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles RichTextBox1.MouseClick
-        req1 = 1
+        selectedBox = 1
     End Sub
     Private Sub RichTextBox1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles RichTextBox1.MouseDown
-        req1 = 1
+        selectedBox = 1
     End Sub
     Private Sub RichTextBox1_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles RichTextBox1.TextChanged
         If RichTextBox1.Text.Length = 0 Then
@@ -337,17 +337,17 @@ Partial Public Class Form1
         All.WorkerSupportsCancellation = True
         All.CancelAsync()
         If All.IsBusy = False Then
-            kk1 = 3
+            operation = 3
             All.RunWorkerAsync()
         Else
             MessageBox.Show("A process is running. Please wait!", "Warning", MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
     End Sub
     Private Sub RichTextBox3_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles RichTextBox3.MouseClick
-        req1 = 3
+        selectedBox = 3
     End Sub
     Private Sub RichTextBox3_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles RichTextBox3.MouseDown
-        req1 = 3
+        selectedBox = 3
     End Sub
     Private Sub RichTextBox3_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles RichTextBox3.TextChanged
         ' The assignment re-raises TextChanged once; the length is then 1 and nothing more
@@ -370,7 +370,7 @@ Partial Public Class Form1
         All.WorkerSupportsCancellation = True
         All.CancelAsync()
         If All.IsBusy = False Then
-            kk1 = 2
+            operation = 2
             All.RunWorkerAsync()
         Else
             MessageBox.Show("A process is running. Please wait!", "Warning", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -396,7 +396,7 @@ Partial Public Class Form1
         All.WorkerSupportsCancellation = True
         All.CancelAsync()
         If All.IsBusy = False Then
-            kk1 = 5
+            operation = 5
             All.RunWorkerAsync()
         Else
             MessageBox.Show("A process is running. Please wait!", "Warning", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -442,7 +442,7 @@ Partial Public Class Form1
         All.WorkerSupportsCancellation = True
         All.CancelAsync()
         If All.IsBusy = False Then
-            kk1 = 4
+            operation = 4
             All.RunWorkerAsync()
         Else
             MessageBox.Show("A process is running. Please wait!", "Warning", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -505,7 +505,7 @@ Partial Public Class Form1
         All.WorkerSupportsCancellation = True
         All.CancelAsync()
         If All.IsBusy = False Then
-            kk1 = 6
+            operation = 6
             All.RunWorkerAsync()
         Else
             MessageBox.Show("A process is running. Please wait!", "Warning", MessageBoxButtons.OK, MessageBoxIcon.Information)

@@ -14,62 +14,62 @@ Partial Public Class Form1
     ''' </summary>
     Dim Version As Double
     ''' <summary>
-    ''' Runs when the background job ends and reports from kk1 which operation finished. Every
-    ''' branch starts Timer1, whose tick either re-enables the buttons or, for kk1 = 9, runs the
+    ''' Runs when the background job ends and reports which operation finished. Every branch
+    ''' starts Timer1, whose tick either re-enables the buttons or, for operation = 9, runs the
     ''' version check. Code 9 sets no status text.
     ''' </summary>
     Private Sub All_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles All.RunWorkerCompleted
-        If kk1 = 1 Then
+        If operation = 1 Then
 
             ToolStripStatusLabel1.Text = "Last Command=(+)"
             ToolStripStatusLabel1.Visible = True
             Label4.Visible = False
             Timer1.Enabled = True
-        ElseIf kk1 = 2 Then
+        ElseIf operation = 2 Then
 
             ToolStripStatusLabel1.Text = "Last Command=(-)"
             ToolStripStatusLabel1.Visible = True
             Label4.Visible = False
             Timer1.Enabled = True
-        ElseIf kk1 = 3 Then
+        ElseIf operation = 3 Then
 
             ToolStripStatusLabel1.Text = "Last Command=(×)"
             ToolStripStatusLabel1.Visible = True
             Label4.Visible = False
             Timer1.Enabled = True
-        ElseIf kk1 = 4 Then
+        ElseIf operation = 4 Then
 
             ToolStripStatusLabel1.Text = "Last Command=(/)"
             ToolStripStatusLabel1.Visible = True
             Label4.Visible = False
             Timer1.Enabled = True
-        ElseIf kk1 = 5 Then
+        ElseIf operation = 5 Then
             ToolStripStatusLabel1.Visible = True
             ToolStripStatusLabel1.Text = "Last Command=(!)"
             Label4.Visible = False
             Timer1.Enabled = True
-        ElseIf kk1 = 6 Then
+        ElseIf operation = 6 Then
 
             ToolStripStatusLabel1.Text = "Last Command=(√)"
             ToolStripStatusLabel1.Visible = True
             Label4.Visible = False
             Timer1.Enabled = True
-        ElseIf kk1 = 7 Then
+        ElseIf operation = 7 Then
 
             ToolStripStatusLabel1.Text = "Last Command=(X^n)"
             ToolStripStatusLabel1.Visible = True
             Label4.Visible = False
             Timer1.Enabled = True
-        ElseIf kk1 = 8 Then
+        ElseIf operation = 8 Then
 
             ToolStripStatusLabel1.Text = "Last Command=(n√x)"
             ToolStripStatusLabel1.Visible = True
             Label4.Visible = False
             Timer1.Enabled = True
-        ElseIf kk1 = 9 Then
+        ElseIf operation = 9 Then
             Timer1.Enabled = True
 
-        ElseIf kk1 = 10 Then
+        ElseIf operation = 10 Then
 
             ToolStripStatusLabel1.Text = "Last Command=(Mod)"
             ToolStripStatusLabel1.Visible = True
@@ -80,19 +80,19 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' kk2 counts Timer1 ticks and is compared with kk3.
+    ''' tickCount counts Timer1 ticks and is compared with ticksToWait.
     ''' </summary>
-    Dim kk2 As Double
-    Dim kk3 As Integer
+    Dim tickCount As Double
+    Dim ticksToWait As Integer
     ''' <summary>
-    ''' Counts ticks until kk2 reaches kk3, then stops the timer and acts once. kk2 returns to 0, so
-    ''' the next start counts from zero.
+    ''' Counts ticks until tickCount reaches ticksToWait, then stops the timer and acts once.
+    ''' tickCount returns to 0, so the next start counts from zero.
     ''' </summary>
     Private Sub Timer1_Tick(sender As System.Object, e As System.EventArgs) Handles Timer1.Tick
-        kk2 = kk2 + 1
-        If kk2 >= kk3 Then
+        tickCount = tickCount + 1
+        If tickCount >= ticksToWait Then
             Timer1.Stop()
-            If kk1 = 9 Then
+            If operation = 9 Then
 
                 ' UPD.txt is read from the program's own folder.
                 Dim sFilePath As String = My.Application.Info.DirectoryPath
@@ -108,20 +108,20 @@ Partial Public Class Form1
                     ' comparison with Version is exact, so any other value, an older one included,
                     ' is reported as an available version.
                     If Val(objReader) = Version Then
-                        kk4 = 1
+                        updateCheckResult = 1
                     Else
-                        kk4 = 2
-                        kk5 = lines(2)
+                        updateCheckResult = 2
+                        availableVersion = lines(2)
                     End If
                 End If
-                ' When UPD.txt is missing, kk4 keeps the result of the previous check. With no
-                ' earlier check (kk4 = 0), no dialog opens.
-                If kk4 = 1 Then
+                ' When UPD.txt is missing, updateCheckResult keeps the result of the previous
+                ' check. With no earlier check (updateCheckResult = 0), no dialog opens.
+                If updateCheckResult = 1 Then
                     Dialog6.Label1.Text = "Your version is current."
                     Dialog6.Button1.Enabled = False
                     Dialog6.ShowDialog()
-                ElseIf kk4 = 2 Then
-                    Dialog6.Label1.Text = "Version " & kk5 & " is available."
+                ElseIf updateCheckResult = 2 Then
+                    Dialog6.Label1.Text = "Version " & availableVersion & " is available."
                     Dialog6.Button1.Enabled = True
                     Dialog6.ShowDialog()
                 End If
@@ -141,7 +141,7 @@ Partial Public Class Form1
                 Button31.Enabled = True
 
             End If
-            kk2 = 0
+            tickCount = 0
         End If
 
 
@@ -171,19 +171,19 @@ Partial Public Class Form1
         End Try
     End Sub
     ''' <summary>
-    ''' kk4 holds the last version check result: 1 is current, 2 means another version was found,
-    ''' and 0 means no check yet.
+    ''' updateCheckResult holds the last version check result: 1 is current, 2 means another
+    ''' version was found, and 0 means no check yet.
     ''' </summary>
-    Dim kk4 As Integer
+    Dim updateCheckResult As Integer
     ''' <summary>
-    ''' kk5 holds the version text from UPD.txt that the dialog shows.
+    ''' availableVersion holds the version text from UPD.txt that the dialog shows.
     ''' </summary>
-    Dim kk5 As String
+    Dim availableVersion As String
     ''' <summary>
-    ''' Digit key 1 appends "1" to the field chosen by req1.
+    ''' Digit key 1 appends "1" to the field chosen by selectedBox.
     ''' </summary>
     Private Sub Button14_Click(sender As System.Object, e As System.EventArgs) Handles Button14.Click
-        If req1 = 1 Then
+        If selectedBox = 1 Then
             If RichTextBox1.Text = "0" Then
                 ' A lone "0" is cleared first so the key replaces it instead of leaving a leading
                 ' zero.
@@ -216,7 +216,7 @@ Partial Public Class Form1
             Next i
 
             RichTextBox1.Text = New String(b)
-        ElseIf req1 = 2 Then
+        ElseIf selectedBox = 2 Then
 
             ' Clearing this box raises RichTextBox2_TextChanged, which writes "0" straight back.
             ' So fg below is "0" again, and the leading zero is removed by that handler once the
@@ -252,11 +252,11 @@ Partial Public Class Form1
     ''' Both mouse events point the keypad at RichTextBox2.
     ''' </summary>
     Private Sub RichTextBox2_MouseClick(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles RichTextBox2.MouseClick
-        req1 = 2
+        selectedBox = 2
     End Sub
 
     Private Sub RichTextBox2_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles RichTextBox2.MouseDown
-        req1 = 2
+        selectedBox = 2
     End Sub
 
     ''' <summary>
@@ -311,7 +311,7 @@ Partial Public Class Form1
     ''' Same append as Button14_Click, with "2".
     ''' </summary>
     Private Sub Button15_Click(sender As System.Object, e As System.EventArgs) Handles Button15.Click
-        If req1 = 1 Then
+        If selectedBox = 1 Then
             If RichTextBox1.Text = "0" Then
                 RichTextBox1.Text = ""
             End If
@@ -336,7 +336,7 @@ Partial Public Class Form1
             Next i
 
             RichTextBox1.Text = New String(b)
-        ElseIf req1 = 2 Then
+        ElseIf selectedBox = 2 Then
 
             If RichTextBox2.Text = "0" Then
                 RichTextBox2.Text = ""
@@ -370,7 +370,7 @@ Partial Public Class Form1
     ''' Same append as Button14_Click, with "3".
     ''' </summary>
     Private Sub Button13_Click(sender As System.Object, e As System.EventArgs) Handles Button13.Click
-        If req1 = 1 Then
+        If selectedBox = 1 Then
             If RichTextBox1.Text = "0" Then
                 RichTextBox1.Text = ""
             End If
@@ -395,7 +395,7 @@ Partial Public Class Form1
             Next i
 
             RichTextBox1.Text = New String(b)
-        ElseIf req1 = 2 Then
+        ElseIf selectedBox = 2 Then
 
             If RichTextBox2.Text = "0" Then
                 RichTextBox2.Text = ""
@@ -446,9 +446,9 @@ Partial Public Class Form1
         ' press during a run therefore shows the warning instead of starting a second job.
         All.CancelAsync()
         If All.IsBusy = False Then
-            ' kk1 is set only when the worker is idle, so the completion handler of a job already
-            ' running still reports that job's own operation.
-            kk1 = 7
+            ' operation is set only when the worker is idle, so the completion handler of a job
+            ' already running still reports that job's own operation.
+            operation = 7
             All.RunWorkerAsync()
         Else
 
@@ -458,13 +458,13 @@ Partial Public Class Form1
     End Sub
 
     Private Sub Button16_Click(sender As System.Object, e As System.EventArgs) Handles Button16.Click
-        If req1 = 1 Then
+        If selectedBox = 1 Then
             ' Pi is a fixed string, so its precision is limited to the digits written here. It
             ' replaces the whole field instead of appending.
             RichTextBox1.Text = "3.141592653589793238462643383279502884197169399375105820974944592307816406286"
-        ElseIf req1 = 2 Then
+        ElseIf selectedBox = 2 Then
             RichTextBox2.Text = "3.141592653589793238462643383279502884197169399375105820974944592307816406286"
-        ElseIf req1 = 3 Then
+        ElseIf selectedBox = 3 Then
             RichTextBox3.Text = "3.141592653589793238462643383279502884197169399375105820974944592307816406286"
         End If
     End Sub
@@ -473,7 +473,7 @@ Partial Public Class Form1
     ''' Same append as Button14_Click, with "0".
     ''' </summary>
     Private Sub Button23_Click(sender As System.Object, e As System.EventArgs) Handles Button23.Click
-        If req1 = 1 Then
+        If selectedBox = 1 Then
             If RichTextBox1.Text = "0" Then
                 RichTextBox1.Text = ""
             End If
@@ -498,7 +498,7 @@ Partial Public Class Form1
             Next i
 
             RichTextBox1.Text = New String(b)
-        ElseIf req1 = 2 Then
+        ElseIf selectedBox = 2 Then
 
             If RichTextBox2.Text = "0" Then
                 RichTextBox2.Text = ""
@@ -532,7 +532,7 @@ Partial Public Class Form1
     ''' first, with no zero before it.
     ''' </summary>
     Private Sub Button27_Click(sender As System.Object, e As System.EventArgs) Handles Button27.Click
-        If req1 = 1 Then
+        If selectedBox = 1 Then
             If RichTextBox1.Text = "0" Then
                 RichTextBox1.Text = ""
             End If
@@ -557,7 +557,7 @@ Partial Public Class Form1
             Next i
 
             RichTextBox1.Text = New String(b)
-        ElseIf req1 = 2 Then
+        ElseIf selectedBox = 2 Then
 
             If RichTextBox2.Text = "0" Then
                 RichTextBox2.Text = ""
@@ -591,7 +591,7 @@ Partial Public Class Form1
     ''' Same append as Button14_Click, with "4".
     ''' </summary>
     Private Sub Button17_Click(sender As System.Object, e As System.EventArgs) Handles Button17.Click
-        If req1 = 1 Then
+        If selectedBox = 1 Then
             If RichTextBox1.Text = "0" Then
                 RichTextBox1.Text = ""
             End If
@@ -616,7 +616,7 @@ Partial Public Class Form1
             Next i
 
             RichTextBox1.Text = New String(b)
-        ElseIf req1 = 2 Then
+        ElseIf selectedBox = 2 Then
 
             If RichTextBox2.Text = "0" Then
                 RichTextBox2.Text = ""
@@ -649,7 +649,7 @@ Partial Public Class Form1
     ''' Same append as Button14_Click, with "5".
     ''' </summary>
     Private Sub Button18_Click(sender As System.Object, e As System.EventArgs) Handles Button18.Click
-        If req1 = 1 Then
+        If selectedBox = 1 Then
             If RichTextBox1.Text = "0" Then
                 RichTextBox1.Text = ""
             End If
@@ -674,7 +674,7 @@ Partial Public Class Form1
             Next i
 
             RichTextBox1.Text = New String(b)
-        ElseIf req1 = 2 Then
+        ElseIf selectedBox = 2 Then
 
             If RichTextBox2.Text = "0" Then
                 RichTextBox2.Text = ""
@@ -707,7 +707,7 @@ Partial Public Class Form1
     ''' Same append as Button14_Click, with "6".
     ''' </summary>
     Private Sub Button19_Click(sender As System.Object, e As System.EventArgs) Handles Button19.Click
-        If req1 = 1 Then
+        If selectedBox = 1 Then
             If RichTextBox1.Text = "0" Then
                 RichTextBox1.Text = ""
             End If
@@ -732,7 +732,7 @@ Partial Public Class Form1
             Next i
 
             RichTextBox1.Text = New String(b)
-        ElseIf req1 = 2 Then
+        ElseIf selectedBox = 2 Then
 
             If RichTextBox2.Text = "0" Then
                 RichTextBox2.Text = ""
@@ -766,7 +766,7 @@ Partial Public Class Form1
     ''' Same append as Button14_Click, with "7".
     ''' </summary>
     Private Sub Button22_Click(sender As System.Object, e As System.EventArgs) Handles Button22.Click
-        If req1 = 1 Then
+        If selectedBox = 1 Then
             If RichTextBox1.Text = "0" Then
                 RichTextBox1.Text = ""
             End If
@@ -791,7 +791,7 @@ Partial Public Class Form1
             Next i
 
             RichTextBox1.Text = New String(b)
-        ElseIf req1 = 2 Then
+        ElseIf selectedBox = 2 Then
 
             If RichTextBox2.Text = "0" Then
                 RichTextBox2.Text = ""
@@ -823,7 +823,7 @@ Partial Public Class Form1
     ''' Same append as Button14_Click, with "8".
     ''' </summary>
     Private Sub Button21_Click(sender As System.Object, e As System.EventArgs) Handles Button21.Click
-        If req1 = 1 Then
+        If selectedBox = 1 Then
             If RichTextBox1.Text = "0" Then
                 RichTextBox1.Text = ""
             End If
@@ -848,7 +848,7 @@ Partial Public Class Form1
             Next i
 
             RichTextBox1.Text = New String(b)
-        ElseIf req1 = 2 Then
+        ElseIf selectedBox = 2 Then
 
             If RichTextBox2.Text = "0" Then
                 RichTextBox2.Text = ""
@@ -882,7 +882,7 @@ Partial Public Class Form1
     ''' Same append as Button14_Click, with "9".
     ''' </summary>
     Private Sub Button20_Click(sender As System.Object, e As System.EventArgs) Handles Button20.Click
-        If req1 = 1 Then
+        If selectedBox = 1 Then
             If RichTextBox1.Text = "0" Then
                 RichTextBox1.Text = ""
             End If
@@ -907,7 +907,7 @@ Partial Public Class Form1
             Next i
 
             RichTextBox1.Text = New String(b)
-        ElseIf req1 = 2 Then
+        ElseIf selectedBox = 2 Then
 
             If RichTextBox2.Text = "0" Then
                 RichTextBox2.Text = ""

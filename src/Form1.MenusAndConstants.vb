@@ -4,23 +4,23 @@ Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' comba is the category code of the list last built in ComboBox2 (1 Temperature through 7
-    ''' Time). It starts at 0, so the first build always differs from comba1.
+    ''' fromCategory is the category code of the list last built in ComboBox2 (1 Temperature
+    ''' through 7 Time). It starts at 0, so the first build always differs from toCategory.
     ''' </summary>
-    Dim comba As Integer
+    Dim fromCategory As Integer
     ''' <summary>
-    ''' comba1 is the category code of the list last built in ComboBox3, using the same 1 to 7 codes
-    ''' as comba.
+    ''' toCategory is the category code of the list last built in ComboBox3, using the same 1 to 7
+    ''' codes as fromCategory.
     ''' </summary>
-    Dim comba1 As Integer
+    Dim toCategory As Integer
 
     Friend WithEvents ColorDialog1 As System.Windows.Forms.ColorDialog
 
     ''' <summary>
-    ''' Works on the first two fields only. With req1 = 3 the answer field is left as it is.
+    ''' Works on the first two fields only. With selectedBox = 3 the answer field is left as it is.
     ''' </summary>
     Private Sub Button26_Click(sender As Object, e As EventArgs) Handles Button26.Click
-        If req1 = 1 Then
+        If selectedBox = 1 Then
             ' An empty field is seeded with "0" so dd is at least 1 and the array bound dd - 2 is
             ' at least -1, an empty array.
             If RichTextBox1.Text.Length = 0 Then
@@ -35,7 +35,7 @@ Partial Public Class Form1
                 Delete(i1 - 1) = cc(i1 - 1)
             Next
             RichTextBox1.Text = New String(Delete)
-        ElseIf req1 = 2 Then
+        ElseIf selectedBox = 2 Then
             If RichTextBox2.Text.Length = 0 Then
                 RichTextBox2.Text = "0"
             End If
@@ -121,7 +121,7 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub PasteToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles PasteToolStripMenuItem.Click
         Try
-            If req1 = 1 Then
+            If selectedBox = 1 Then
                 ' Empty fields skip SetText, which rejects empty text. The clipboard then keeps
                 ' what it held before.
                 If RichTextBox1.Text.Length <> 0 Then
@@ -130,14 +130,14 @@ Partial Public Class Form1
                     My.Computer.Clipboard.SetText(s)
                     RichTextBox1.Text = ""
                 End If
-            ElseIf req1 = 2 Then
+            ElseIf selectedBox = 2 Then
                 If RichTextBox2.Text.Length <> 0 Then
                     Dim s As String
                     s = RichTextBox2.Text
                     My.Computer.Clipboard.SetText(s)
                     RichTextBox2.Text = ""
                 End If
-            ElseIf req1 = 3 Then
+            ElseIf selectedBox = 3 Then
                 If RichTextBox3.Text.Length <> 0 Then
                     Dim s As String
                     s = RichTextBox3.Text
@@ -154,19 +154,19 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub CopyToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CopyToolStripMenuItem.Click
         Try
-            If req1 = 1 Then
+            If selectedBox = 1 Then
                 If RichTextBox1.Text.Length <> 0 Then
                     Dim s As String
                     s = RichTextBox1.Text
                     My.Computer.Clipboard.SetText(s)
                 End If
-            ElseIf req1 = 2 Then
+            ElseIf selectedBox = 2 Then
                 If RichTextBox2.Text.Length <> 0 Then
                     Dim s As String
                     s = RichTextBox2.Text
                     My.Computer.Clipboard.SetText(s)
                 End If
-            ElseIf req1 = 3 Then
+            ElseIf selectedBox = 3 Then
                 If RichTextBox3.Text.Length <> 0 Then
                     Dim s As String
                     s = RichTextBox3.Text
@@ -184,15 +184,15 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub PasteToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles PasteToolStripMenuItem1.Click
         Try
-            If req1 = 1 Then
+            If selectedBox = 1 Then
                 Dim s As String
                 s = My.Computer.Clipboard.GetText
                 RichTextBox1.Text = s
-            ElseIf req1 = 2 Then
+            ElseIf selectedBox = 2 Then
                 Dim s As String
                 s = My.Computer.Clipboard.GetText
                 RichTextBox2.Text = s
-            ElseIf req1 = 3 Then
+            ElseIf selectedBox = 3 Then
                 Dim s As String
                 s = My.Computer.Clipboard.GetText
                 RichTextBox3.Text = s
@@ -269,9 +269,9 @@ Partial Public Class Form1
         ' then the warning is shown instead of a new start.
         All.CancelAsync()
         If All.IsBusy <> True Then
-            ' kk1 is written only when the worker is idle, so a running job never sees its
+            ' operation is written only when the worker is idle, so a running job never sees its
             ' selector change.
-            kk1 = 8
+            operation = 8
             All.RunWorkerAsync()
         Else
             MessageBox.Show("A process is running. Please wait!", "Warning", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -294,10 +294,10 @@ Partial Public Class Form1
         If IsAvailable = True Then
             All.WorkerSupportsCancellation = True
             All.CancelAsync()
-            ' kk1 = 9 is set just before the worker starts, and only when no job is running, as
+            ' operation = 9 is set just before the worker starts, and only when no job is running, as
             ' the button handlers do.
             If All.IsBusy = False Then
-                kk1 = 9
+                operation = 9
                 All.RunWorkerAsync()
             Else
                 MessageBox.Show("A process is running. Please wait!", "Warning", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -308,15 +308,15 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Each constant button writes a fixed decimal string into the field chosen by req1, replacing
-    ''' its content.
+    ''' Each constant button writes a fixed decimal string into the field chosen by selectedBox,
+    ''' replacing its content.
     ''' </summary>
     Private Sub Button28_Click(sender As Object, e As EventArgs) Handles Button28.Click
-        If req1 = 1 Then
+        If selectedBox = 1 Then
             RichTextBox1.Text = "2.71828182845904523536028747135266249775724709369995957496696762772407663035354759"
-        ElseIf req1 = 2 Then
+        ElseIf selectedBox = 2 Then
             RichTextBox2.Text = "2.71828182845904523536028747135266249775724709369995957496696762772407663035354759"
-        ElseIf req1 = 3 Then
+        ElseIf selectedBox = 3 Then
             RichTextBox3.Text = "2.71828182845904523536028747135266249775724709369995957496696762772407663035354759"
         End If
     End Sub
@@ -325,41 +325,41 @@ Partial Public Class Form1
     ''' The leading zeros are written out, so the field gets plain decimal text with no exponent.
     ''' </summary>
     Private Sub Button8_Click_1(sender As Object, e As EventArgs) Handles Button8.Click
-        If req1 = 1 Then
+        If selectedBox = 1 Then
             RichTextBox1.Text = "0.0000000000667384"
-        ElseIf req1 = 2 Then
+        ElseIf selectedBox = 2 Then
             RichTextBox2.Text = "0.0000000000667384"
-        ElseIf req1 = 3 Then
+        ElseIf selectedBox = 3 Then
             RichTextBox3.Text = "0.0000000000667384"
         End If
     End Sub
 
     Private Sub Button10_Click(sender As Object, e As EventArgs) Handles Button10.Click
-        If req1 = 1 Then
+        If selectedBox = 1 Then
             RichTextBox1.Text = "0.000000000000000000000000000000000662606957"
-        ElseIf req1 = 2 Then
+        ElseIf selectedBox = 2 Then
             RichTextBox2.Text = "0.000000000000000000000000000000000662606957"
-        ElseIf req1 = 3 Then
+        ElseIf selectedBox = 3 Then
             RichTextBox3.Text = "0.000000000000000000000000000000000662606957"
         End If
     End Sub
 
     Private Sub Button29_Click(sender As Object, e As EventArgs) Handles Button29.Click
-        If req1 = 1 Then
+        If selectedBox = 1 Then
             RichTextBox1.Text = "299792458"
-        ElseIf req1 = 2 Then
+        ElseIf selectedBox = 2 Then
             RichTextBox2.Text = "299792458"
-        ElseIf req1 = 3 Then
+        ElseIf selectedBox = 3 Then
             RichTextBox3.Text = "299792458"
         End If
     End Sub
 
     Private Sub Button30_Click(sender As Object, e As EventArgs) Handles Button30.Click
-        If req1 = 1 Then
+        If selectedBox = 1 Then
             RichTextBox1.Text = "0.000000000000000000160217733"
-        ElseIf req1 = 2 Then
+        ElseIf selectedBox = 2 Then
             RichTextBox2.Text = "0.000000000000000000160217733"
-        ElseIf req1 = 3 Then
+        ElseIf selectedBox = 3 Then
             RichTextBox3.Text = "0.000000000000000000160217733"
         End If
     End Sub
@@ -369,19 +369,19 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub CopyToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles CopyToolStripMenuItem1.Click
         Try
-            If req1 = 1 Then
+            If selectedBox = 1 Then
                 If RichTextBox1.Text.Length <> 0 Then
                     Dim s As String
                     s = RichTextBox1.Text
                     My.Computer.Clipboard.SetText(s)
                 End If
-            ElseIf req1 = 2 Then
+            ElseIf selectedBox = 2 Then
                 If RichTextBox2.Text.Length <> 0 Then
                     Dim s As String
                     s = RichTextBox2.Text
                     My.Computer.Clipboard.SetText(s)
                 End If
-            ElseIf req1 = 3 Then
+            ElseIf selectedBox = 3 Then
                 If RichTextBox3.Text.Length <> 0 Then
                     Dim s As String
                     s = RichTextBox3.Text
@@ -399,21 +399,21 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub CutToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CutToolStripMenuItem.Click
         Try
-            If req1 = 1 Then
+            If selectedBox = 1 Then
                 If RichTextBox1.Text.Length <> 0 Then
                     Dim s As String
                     s = RichTextBox1.Text
                     My.Computer.Clipboard.SetText(s)
                     RichTextBox1.Text = ""
                 End If
-            ElseIf req1 = 2 Then
+            ElseIf selectedBox = 2 Then
                 If RichTextBox2.Text.Length <> 0 Then
                     Dim s As String
                     s = RichTextBox2.Text
                     My.Computer.Clipboard.SetText(s)
                     RichTextBox2.Text = ""
                 End If
-            ElseIf req1 = 3 Then
+            ElseIf selectedBox = 3 Then
                 If RichTextBox3.Text.Length <> 0 Then
                     Dim s As String
                     s = RichTextBox3.Text
@@ -430,15 +430,15 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub PasteToolStripMenuItem2_Click(sender As Object, e As EventArgs) Handles PasteToolStripMenuItem2.Click
         Try
-            If req1 = 1 Then
+            If selectedBox = 1 Then
                 Dim s As String
                 s = My.Computer.Clipboard.GetText
                 RichTextBox1.Text = s
-            ElseIf req1 = 2 Then
+            ElseIf selectedBox = 2 Then
                 Dim s As String
                 s = My.Computer.Clipboard.GetText
                 RichTextBox2.Text = s
-            ElseIf req1 = 3 Then
+            ElseIf selectedBox = 3 Then
                 Dim s As String
                 s = My.Computer.Clipboard.GetText
                 RichTextBox3.Text = s
@@ -525,7 +525,7 @@ Partial Public Class Form1
         All.WorkerSupportsCancellation = True
         All.CancelAsync()
         If All.IsBusy <> True Then
-            kk1 = 10
+            operation = 10
             All.RunWorkerAsync()
         Else
             MessageBox.Show("A process is running. Please wait!", "Warning", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -538,7 +538,7 @@ Partial Public Class Form1
 
     ''' <summary>
     ''' Rebuilds the From list from the category in ComboBox1 on every click. Items.Clear drops any
-    ''' earlier pick. An unknown category leaves the list and comba unchanged.
+    ''' earlier pick. An unknown category leaves the list and fromCategory unchanged.
     ''' </summary>
     Private Sub ComboBox2_Click(sender As Object, e As EventArgs) Handles ComboBox2.Click
         If ComboBox1.Text = "Temperature" Then
@@ -549,8 +549,8 @@ Partial Public Class Form1
             ComboBox2.Items.Add("Kelvin")
             ' When the To list holds another category, its text is reset to "To", so the two boxes
             ' never show units from different categories.
-            comba = 1
-            If comba <> comba1 Then
+            fromCategory = 1
+            If fromCategory <> toCategory Then
                 ComboBox3.Text = "To"
             End If
         ElseIf ComboBox1.Text = "Length" Then
@@ -565,8 +565,8 @@ Partial Public Class Form1
             ComboBox2.Items.Add("Foot")
             ComboBox2.Items.Add("Inch")
             ComboBox2.Items.Add("Nautical mile")
-            comba = 2
-            If comba <> comba1 Then
+            fromCategory = 2
+            If fromCategory <> toCategory Then
                 ComboBox3.Text = "To"
             End If
         ElseIf ComboBox1.Text = "Mass" Then
@@ -582,8 +582,8 @@ Partial Public Class Form1
             ComboBox2.Items.Add("Stone")
             ComboBox2.Items.Add("Pound")
             ComboBox2.Items.Add("Ounce")
-            comba = 3
-            If comba <> comba1 Then
+            fromCategory = 3
+            If fromCategory <> toCategory Then
                 ComboBox3.Text = "To"
             End If
         ElseIf ComboBox1.Text = "Speed" Then
@@ -594,8 +594,8 @@ Partial Public Class Form1
             ComboBox2.Items.Add("Meters/sec")
             ComboBox2.Items.Add("Km/hour")
             ComboBox2.Items.Add("Knot")
-            comba = 4
-            If comba <> comba1 Then
+            fromCategory = 4
+            If fromCategory <> toCategory Then
                 ComboBox3.Text = "To"
             End If
         ElseIf ComboBox1.Text = "Volume" Then
@@ -608,8 +608,8 @@ Partial Public Class Form1
             ComboBox2.Items.Add("Imperial gal")
             ComboBox2.Items.Add("Cubic foot")
             ComboBox2.Items.Add("Cubic inch")
-            comba = 5
-            If comba <> comba1 Then
+            fromCategory = 5
+            If fromCategory <> toCategory Then
                 ComboBox3.Text = "To"
             End If
         ElseIf ComboBox1.Text = "Area" Then
@@ -623,8 +623,8 @@ Partial Public Class Form1
             ComboBox2.Items.Add("Square yard")
             ComboBox2.Items.Add("Square foot")
             ComboBox2.Items.Add("Square inch")
-            comba = 6
-            If comba <> comba1 Then
+            fromCategory = 6
+            If fromCategory <> toCategory Then
                 ComboBox3.Text = "To"
             End If
         ElseIf ComboBox1.Text = "Time" Then
@@ -640,8 +640,8 @@ Partial Public Class Form1
             ComboBox2.Items.Add("Week")
             ComboBox2.Items.Add("Month")
             ComboBox2.Items.Add("Year")
-            comba = 7
-            If comba <> comba1 Then
+            fromCategory = 7
+            If fromCategory <> toCategory Then
                 ComboBox3.Text = "To"
             End If
         End If
@@ -656,7 +656,7 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Mirror of ComboBox2_Click for the To list. It sets comba1 and resets ComboBox2's text when
+    ''' Mirror of ComboBox2_Click for the To list. It sets toCategory and resets ComboBox2's text when
     ''' the categories differ.
     ''' </summary>
     Private Sub ComboBox3_Click(sender As Object, e As EventArgs) Handles ComboBox3.Click
@@ -668,8 +668,8 @@ Partial Public Class Form1
             ComboBox3.Items.Add("Kelvin")
             ' Codes 1 to 7 must match the ones set in ComboBox2_Click, or the mismatch reset fires
             ' wrongly.
-            comba1 = 1
-            If comba <> comba1 Then
+            toCategory = 1
+            If fromCategory <> toCategory Then
                 ComboBox2.Text = "From"
             End If
         ElseIf ComboBox1.Text = "Length" Then
@@ -684,8 +684,8 @@ Partial Public Class Form1
             ComboBox3.Items.Add("Foot")
             ComboBox3.Items.Add("Inch")
             ComboBox3.Items.Add("Nautical mile")
-            comba1 = 2
-            If comba <> comba1 Then
+            toCategory = 2
+            If fromCategory <> toCategory Then
                 ComboBox2.Text = "From"
             End If
 
@@ -702,8 +702,8 @@ Partial Public Class Form1
             ComboBox3.Items.Add("Stone")
             ComboBox3.Items.Add("Pound")
             ComboBox3.Items.Add("Ounce")
-            comba1 = 3
-            If comba <> comba1 Then
+            toCategory = 3
+            If fromCategory <> toCategory Then
                 ComboBox2.Text = "From"
             End If
         ElseIf ComboBox1.Text = "Speed" Then
@@ -714,8 +714,8 @@ Partial Public Class Form1
             ComboBox3.Items.Add("Meters/sec")
             ComboBox3.Items.Add("Km/hour")
             ComboBox3.Items.Add("Knot")
-            comba1 = 4
-            If comba <> comba1 Then
+            toCategory = 4
+            If fromCategory <> toCategory Then
                 ComboBox2.Text = "From"
             End If
         ElseIf ComboBox1.Text = "Volume" Then
@@ -728,8 +728,8 @@ Partial Public Class Form1
             ComboBox3.Items.Add("Imperial gal")
             ComboBox3.Items.Add("Cubic foot")
             ComboBox3.Items.Add("Cubic inch")
-            comba1 = 5
-            If comba <> comba1 Then
+            toCategory = 5
+            If fromCategory <> toCategory Then
                 ComboBox2.Text = "From"
             End If
         ElseIf ComboBox1.Text = "Area" Then
@@ -743,8 +743,8 @@ Partial Public Class Form1
             ComboBox3.Items.Add("Square yard")
             ComboBox3.Items.Add("Square foot")
             ComboBox3.Items.Add("Square inch")
-            comba1 = 6
-            If comba <> comba1 Then
+            toCategory = 6
+            If fromCategory <> toCategory Then
                 ComboBox2.Text = "From"
             End If
         ElseIf ComboBox1.Text = "Time" Then
@@ -760,8 +760,8 @@ Partial Public Class Form1
             ComboBox3.Items.Add("Week")
             ComboBox3.Items.Add("Month")
             ComboBox3.Items.Add("Year")
-            comba1 = 7
-            If comba <> comba1 Then
+            toCategory = 7
+            If fromCategory <> toCategory Then
                 ComboBox2.Text = "From"
             End If
         End If

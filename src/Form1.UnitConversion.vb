@@ -83,7 +83,7 @@ Partial Public Class Form1
 
         Dim tempint10 As Integer = 0
 
-        If (comba = comba1) Then
+        If (fromCategory = toCategory) Then
 
             tempint10 = 1
 
@@ -94,7 +94,7 @@ Partial Public Class Form1
         End If
 
         ' All three conditions must hold for anything to be converted. When the gate fails,
-        ' RichTextBox3 keeps what it showed before, and no message is shown for the comba check.
+        ' RichTextBox3 keeps what it showed before, and no message is shown for the fromCategory check.
         If DecimalCount1 <= 1 And ErrorCount1 = 0 And tempint10 = 1 Then
 
             ' From here on, values are handled as text. Every arithmetic step goes through mulR,

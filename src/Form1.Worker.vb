@@ -6,12 +6,12 @@ Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
     Private Sub All_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles All.DoWork
-        If kk1 = 1 Or kk1 = 2 Or kk1 = 3 Or kk1 = 4 Or kk1 = 5 Or kk1 = 6 Or kk1 = 7 Or kk1 = 8 Or kk1 = 10 Then
+        If operation = 1 Or operation = 2 Or operation = 3 Or operation = 4 Or operation = 5 Or operation = 6 Or operation = 7 Or operation = 8 Or operation = 10 Then
             Me.Cursor = Cursors.AppStarting
             Me.Label4.Visible = 1 ' Show loading..
         End If
         ' ADDITION
-        If kk1 = 1 Then
+        If operation = 1 Then
             Try
                 If RichTextBox1.Text.Length = 0 Then
                     RichTextBox1.Text = "0"
@@ -125,7 +125,7 @@ Partial Public Class Form1
             All.WorkerSupportsCancellation = True
             All.CancelAsync()
             ' SUBTRACTION
-        ElseIf kk1 = 2 Then
+        ElseIf operation = 2 Then
             Try
                 If RichTextBox1.Text.Length = 0 Then
                     RichTextBox1.Text = "0"
@@ -239,7 +239,7 @@ Partial Public Class Form1
             All.WorkerSupportsCancellation = True
             All.CancelAsync()
             ' MULTIPLICATION
-        ElseIf kk1 = 3 Then
+        ElseIf operation = 3 Then
             Try
                 If RichTextBox1.Text.Length = 0 Then
                     RichTextBox1.Text = "0"
@@ -341,7 +341,7 @@ Partial Public Class Form1
             All.WorkerSupportsCancellation = True
             All.CancelAsync()
             ' DIVISION
-        ElseIf kk1 = 4 Then
+        ElseIf operation = 4 Then
             ' --------
             If RichTextBox1.Text.Length = 0 Then
                 RichTextBox1.Text = "0"
@@ -446,7 +446,7 @@ Partial Public Class Form1
             All.WorkerSupportsCancellation = True
             All.CancelAsync()
             ' FACTORIAL
-        ElseIf kk1 = 5 Then
+        ElseIf operation = 5 Then
             Try
                 If RichTextBox1.Text.Length = 0 Then
                     RichTextBox1.Text = "0"
@@ -610,7 +610,7 @@ Partial Public Class Form1
             All.WorkerSupportsCancellation = True
             All.CancelAsync()
             ' SQRT
-        ElseIf kk1 = 6 Then
+        ElseIf operation = 6 Then
             Try
                 If RichTextBox1.Text.Length = 0 Then
                     RichTextBox1.Text = "0"
@@ -695,7 +695,7 @@ Partial Public Class Form1
                 Me.Close()
             End Try
             ' XN
-        ElseIf kk1 = 7 Then
+        ElseIf operation = 7 Then
             Try
                 If RichTextBox1.Text.Length = 0 Then
                     RichTextBox1.Text = "0"
@@ -779,7 +779,7 @@ Partial Public Class Form1
                 MessageBox.Show("Unexpected problem occurred", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Me.Close()
             End Try
-        ElseIf kk1 = 8 Then
+        ElseIf operation = 8 Then
 
             Try
                 If RichTextBox1.Text.Length = 0 Then
@@ -874,7 +874,7 @@ Partial Public Class Form1
                 Me.Close()
             End Try
             ' UPDATE
-        ElseIf kk1 = 9 Then
+        ElseIf operation = 9 Then
 
             Try
                 Dim systemPath = My.Application.Info.DirectoryPath
@@ -892,7 +892,7 @@ Partial Public Class Form1
             Catch ex5 As Exception
             End Try
 
-        ElseIf kk1 = 10 Then
+        ElseIf operation = 10 Then
             Try
                 If RichTextBox1.Text.Length = 0 Then
                     RichTextBox1.Text = "0"
