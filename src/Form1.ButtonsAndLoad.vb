@@ -37,10 +37,9 @@ Partial Public Class Form1
     Friend WithEvents Button25 As System.Windows.Forms.Button
 
     ''' <summary>
-    ''' Handles Button7, not Button8. It validates both entries and writes the comparison result to
-    ''' RichTextBox3.
+    ''' Validates both entries and writes the comparison result to RichTextBox3.
     ''' </summary>
-    Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button7.Click
+    Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button7.Click
         Try
             Dim t1, len1, num1, num4, num11 As Integer
             Dim str1 As String

@@ -87,7 +87,7 @@ Partial Class Form1
         Me.MoveAnsToNum1ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.MoveAnsToNum2ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.OptionToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.PasteToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.CutToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem()
         Me.PasteToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem()
         Me.PasteToolStripMenuItem2 = New System.Windows.Forms.ToolStripMenuItem()
         Me.RichTextBox1 = New System.Windows.Forms.RichTextBox()
@@ -147,7 +147,7 @@ Partial Class Form1
         '
         'EditToolStripMenuItem
         '
-        Me.EditToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.CopyToolStripMenuItem, Me.PasteToolStripMenuItem, Me.ToolStripSeparator1, Me.PasteToolStripMenuItem1, Me.MoveAnsToNum1ToolStripMenuItem, Me.MoveAnsToNum2ToolStripMenuItem})
+        Me.EditToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.CopyToolStripMenuItem, Me.CutToolStripMenuItem1, Me.ToolStripSeparator1, Me.PasteToolStripMenuItem1, Me.MoveAnsToNum1ToolStripMenuItem, Me.MoveAnsToNum2ToolStripMenuItem})
         Me.EditToolStripMenuItem.Name = "EditToolStripMenuItem"
         Me.EditToolStripMenuItem.Text = "Edit"
         '
@@ -156,10 +156,10 @@ Partial Class Form1
         Me.CopyToolStripMenuItem.Name = "CopyToolStripMenuItem"
         Me.CopyToolStripMenuItem.Text = "Copy"
         '
-        'PasteToolStripMenuItem
+        'CutToolStripMenuItem1
         '
-        Me.PasteToolStripMenuItem.Name = "PasteToolStripMenuItem"
-        Me.PasteToolStripMenuItem.Text = "Cut"
+        Me.CutToolStripMenuItem1.Name = "CutToolStripMenuItem1"
+        Me.CutToolStripMenuItem1.Text = "Cut"
         '
         'ToolStripSeparator1
         '

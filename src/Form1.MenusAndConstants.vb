@@ -119,7 +119,7 @@ Partial Public Class Form1
     ''' Copies the chosen field to the clipboard and then clears it, the same steps as
     ''' CutToolStripMenuItem_Click.
     ''' </summary>
-    Private Sub PasteToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles PasteToolStripMenuItem.Click
+    Private Sub CutToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles CutToolStripMenuItem1.Click
         Try
             If selectedBox = 1 Then
                 ' Empty fields skip SetText, which rejects empty text. The clipboard then keeps
@@ -324,7 +324,7 @@ Partial Public Class Form1
     ''' <summary>
     ''' The leading zeros are written out, so the field gets plain decimal text with no exponent.
     ''' </summary>
-    Private Sub Button8_Click_1(sender As Object, e As EventArgs) Handles Button8.Click
+    Private Sub Button8_Click(sender As Object, e As EventArgs) Handles Button8.Click
         If selectedBox = 1 Then
             RichTextBox1.Text = "0.0000000000667384"
         ElseIf selectedBox = 2 Then

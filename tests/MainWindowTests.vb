@@ -214,7 +214,7 @@ Public Class MainWindowTests
                    f.PasteToolStripMenuItem1.PerformClick()
                    Assert.Equal("123", f.RichTextBox2.Text)
                    f.RichTextBox2.Text = "45"
-                   f.PasteToolStripMenuItem.PerformClick()
+                   f.CutToolStripMenuItem1.PerformClick()
                    Assert.Equal("0", f.RichTextBox2.Text)
                    Ui.ClickBox(f.RichTextBox3)
                    f.PasteToolStripMenuItem2.PerformClick()
