@@ -41,11 +41,11 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button7.Click
         Try
-            Dim t1, len1, num1, num4, num11 As Integer
+            Dim t1, len1, num1, num11 As Integer
             Dim str1 As String
             Dim MyChars As Char()
             Dim str2 As String
-            Dim t2, len2, num2, num3, num22 As Integer
+            Dim t2, len2, num2, num22 As Integer
             Dim MyChars2 As Char()
 
             ' An empty entry becomes "0" first; the last-character check below would index -1 on
@@ -165,11 +165,10 @@ Partial Public Class Form1
         ' line.
         Form.CheckForIllegalCrossThreadCalls = False
         If RichTextBox1.Text.Length = 0 Then
-            ' The Integer 0 is converted to the string "0" on assignment.
-            RichTextBox1.Text = 0
+            RichTextBox1.Text = "0"
         End If
         If RichTextBox2.Text.Length = 0 Then
-            RichTextBox2.Text = 0
+            RichTextBox2.Text = "0"
         End If
 
         selectedBox = 1

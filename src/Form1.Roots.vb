@@ -18,7 +18,7 @@ Partial Public Class Form1
         Dim RSTMP As String
         Dim CompV As Integer 'if N have part dec or not
         Dim CompNl As Integer
-        Dim I, J, K, M, O, P, Q As Integer
+        Dim J, K As Integer
 
         ' counter dec
         If N = "0" Then

@@ -34,7 +34,7 @@ Partial Public Class Form1
 
             Next
 
-            RichTextBox1.Text = New [String](TempChar)
+            RichTextBox1.Text = New String(TempChar)
 
 
         End If

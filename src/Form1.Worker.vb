@@ -8,7 +8,7 @@ Partial Public Class Form1
     Private Sub All_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles All.DoWork
         If operation = 1 Or operation = 2 Or operation = 3 Or operation = 4 Or operation = 5 Or operation = 6 Or operation = 7 Or operation = 8 Or operation = 10 Then
             Me.Cursor = Cursors.AppStarting
-            Me.Label4.Visible = 1 ' Show loading..
+            Me.Label4.Visible = True ' Show loading..
         End If
         ' ADDITION
         If operation = 1 Then
@@ -19,10 +19,10 @@ Partial Public Class Form1
                 Dim str As String = RichTextBox1.Text
                 '' Remove unwanted "." at the end:
                 Dim le As Integer = str.Length
-                If CStr(str.Chars((le - 1))) = "." Then
+                If str.Chars(le - 1) = "." Then
                     Dim chars(le - 2) As Char
                     For le2 = 1 To le - 1
-                        chars(le2 - 1) = str.Chars((le2 - 1))
+                        chars(le2 - 1) = str.Chars(le2 - 1)
                     Next
                     Dim strAngle As String = New String(chars)
                     RichTextBox1.Text = strAngle
@@ -31,7 +31,7 @@ Partial Public Class Form1
                 Dim dotna = 0
                 Dim dotte = 0
                 For s = 1 To RichTextBox1.Text.Length
-                    If CStr(RichTextBox1.Text.Chars(s - 1)) = "." Then
+                    If RichTextBox1.Text.Chars(s - 1) = "." Then
                         dotna = dotna + 1
                     End If
                     If dotna > 1 Then
@@ -41,7 +41,7 @@ Partial Public Class Form1
                 Next
                 ' Check if there are any other characters than 0 1 2 3 4 5 6 7 8 9 in Num1 textbox
                 For s = 1 To RichTextBox1.Text.Length
-                    If CStr(RichTextBox1.Text.Chars(s - 1)) <> "0" And CStr(RichTextBox1.Text.Chars(s - 1)) <> "1" And CStr(RichTextBox1.Text.Chars(s - 1)) <> "2" And CStr(RichTextBox1.Text.Chars(s - 1)) <> "3" And CStr(RichTextBox1.Text.Chars(s - 1)) <> "4" And CStr(RichTextBox1.Text.Chars(s - 1)) <> "5" And CStr(RichTextBox1.Text.Chars(s - 1)) <> "6" And CStr(RichTextBox1.Text.Chars(s - 1)) <> "7" And CStr(RichTextBox1.Text.Chars(s - 1)) <> "8" And CStr(RichTextBox1.Text.Chars(s - 1)) <> "9" And CStr(RichTextBox1.Text.Chars(s - 1)) <> "." Then
+                    If RichTextBox1.Text.Chars(s - 1) <> "0" And RichTextBox1.Text.Chars(s - 1) <> "1" And RichTextBox1.Text.Chars(s - 1) <> "2" And RichTextBox1.Text.Chars(s - 1) <> "3" And RichTextBox1.Text.Chars(s - 1) <> "4" And RichTextBox1.Text.Chars(s - 1) <> "5" And RichTextBox1.Text.Chars(s - 1) <> "6" And RichTextBox1.Text.Chars(s - 1) <> "7" And RichTextBox1.Text.Chars(s - 1) <> "8" And RichTextBox1.Text.Chars(s - 1) <> "9" And RichTextBox1.Text.Chars(s - 1) <> "." Then
                         dotte = dotte + 1
                     End If
                     If dotte > 0 Then
@@ -56,10 +56,10 @@ Partial Public Class Form1
                 '' Remove unwanted "." at the end:
                 Dim str2 As String = RichTextBox2.Text
                 Dim le3 As Integer = str2.Length
-                If CStr(str2.Chars((le3 - 1))) = "." Then
+                If str2.Chars(le3 - 1) = "." Then
                     Dim chars(le3 - 2) As Char
                     For le4 = 1 To le3 - 1
-                        chars(le4 - 1) = str2.Chars((le4 - 1))
+                        chars(le4 - 1) = str2.Chars(le4 - 1)
                     Next
                     Dim strAngle As String = New String(chars)
                     RichTextBox2.Text = strAngle
@@ -68,7 +68,7 @@ Partial Public Class Form1
                 Dim dotna2 = 0
                 Dim dotte2 = 0
                 For s = 1 To RichTextBox2.Text.Length
-                    If CStr(RichTextBox2.Text.Chars(s - 1)) = "." Then
+                    If RichTextBox2.Text.Chars(s - 1) = "." Then
                         dotna2 = dotna2 + 1
                     End If
                     If dotna2 > 1 Then
@@ -78,7 +78,7 @@ Partial Public Class Form1
                 Next
                 ' Check if there are any other characters than 0 1 2 3 4 5 6 7 8 9 in Num2 textbox
                 For s = 1 To RichTextBox2.Text.Length
-                    If CStr(RichTextBox2.Text.Chars(s - 1)) <> "0" And CStr(RichTextBox2.Text.Chars(s - 1)) <> "1" And CStr(RichTextBox2.Text.Chars(s - 1)) <> "2" And CStr(RichTextBox2.Text.Chars(s - 1)) <> "3" And CStr(RichTextBox2.Text.Chars(s - 1)) <> "4" And CStr(RichTextBox2.Text.Chars(s - 1)) <> "5" And CStr(RichTextBox2.Text.Chars(s - 1)) <> "6" And CStr(RichTextBox2.Text.Chars(s - 1)) <> "7" And CStr(RichTextBox2.Text.Chars(s - 1)) <> "8" And CStr(RichTextBox2.Text.Chars(s - 1)) <> "9" And CStr(RichTextBox2.Text.Chars(s - 1)) <> "." Then
+                    If RichTextBox2.Text.Chars(s - 1) <> "0" And RichTextBox2.Text.Chars(s - 1) <> "1" And RichTextBox2.Text.Chars(s - 1) <> "2" And RichTextBox2.Text.Chars(s - 1) <> "3" And RichTextBox2.Text.Chars(s - 1) <> "4" And RichTextBox2.Text.Chars(s - 1) <> "5" And RichTextBox2.Text.Chars(s - 1) <> "6" And RichTextBox2.Text.Chars(s - 1) <> "7" And RichTextBox2.Text.Chars(s - 1) <> "8" And RichTextBox2.Text.Chars(s - 1) <> "9" And RichTextBox2.Text.Chars(s - 1) <> "." Then
                         dotte2 = dotte2 + 1
                     End If
                     If dotte2 > 0 Then
@@ -133,10 +133,10 @@ Partial Public Class Form1
                 Dim str3 As String = RichTextBox1.Text
                 '' Remove unwanted "." at the end:
                 Dim le5 As Integer = str3.Length
-                If CStr(str3.Chars((le5 - 1))) = "." Then
+                If str3.Chars(le5 - 1) = "." Then
                     Dim chars(le5 - 2) As Char
                     For le6 = 1 To le5 - 1
-                        chars(le6 - 1) = str3.Chars((le6 - 1))
+                        chars(le6 - 1) = str3.Chars(le6 - 1)
                     Next
                     Dim strAngle As String = New String(chars)
                     RichTextBox1.Text = strAngle
@@ -145,7 +145,7 @@ Partial Public Class Form1
                 Dim dotna = 0
                 Dim dotte = 0
                 For s = 1 To RichTextBox1.Text.Length
-                    If CStr(RichTextBox1.Text.Chars(s - 1)) = "." Then
+                    If RichTextBox1.Text.Chars(s - 1) = "." Then
                         dotna = dotna + 1
                     End If
                     If dotna > 1 Then
@@ -155,7 +155,7 @@ Partial Public Class Form1
                 Next
                 ' Check if there are any other characters than 0 1 2 3 4 5 6 7 8 9 in Num1 textbox
                 For s = 1 To RichTextBox1.Text.Length
-                    If CStr(RichTextBox1.Text.Chars(s - 1)) <> "0" And CStr(RichTextBox1.Text.Chars(s - 1)) <> "1" And CStr(RichTextBox1.Text.Chars(s - 1)) <> "2" And CStr(RichTextBox1.Text.Chars(s - 1)) <> "3" And CStr(RichTextBox1.Text.Chars(s - 1)) <> "4" And CStr(RichTextBox1.Text.Chars(s - 1)) <> "5" And CStr(RichTextBox1.Text.Chars(s - 1)) <> "6" And CStr(RichTextBox1.Text.Chars(s - 1)) <> "7" And CStr(RichTextBox1.Text.Chars(s - 1)) <> "8" And CStr(RichTextBox1.Text.Chars(s - 1)) <> "9" And CStr(RichTextBox1.Text.Chars(s - 1)) <> "." Then
+                    If RichTextBox1.Text.Chars(s - 1) <> "0" And RichTextBox1.Text.Chars(s - 1) <> "1" And RichTextBox1.Text.Chars(s - 1) <> "2" And RichTextBox1.Text.Chars(s - 1) <> "3" And RichTextBox1.Text.Chars(s - 1) <> "4" And RichTextBox1.Text.Chars(s - 1) <> "5" And RichTextBox1.Text.Chars(s - 1) <> "6" And RichTextBox1.Text.Chars(s - 1) <> "7" And RichTextBox1.Text.Chars(s - 1) <> "8" And RichTextBox1.Text.Chars(s - 1) <> "9" And RichTextBox1.Text.Chars(s - 1) <> "." Then
                         dotte = dotte + 1
                     End If
                     If dotte > 0 Then
@@ -170,10 +170,10 @@ Partial Public Class Form1
                 '' Remove unwanted "." at the end:
                 Dim str4 As String = RichTextBox2.Text
                 Dim le7 As Integer = str4.Length
-                If CStr(str4.Chars((le7 - 1))) = "." Then
+                If str4.Chars(le7 - 1) = "." Then
                     Dim chars(le7 - 2) As Char
                     For le8 = 1 To le7 - 1
-                        chars(le8 - 1) = str4.Chars((le8 - 1))
+                        chars(le8 - 1) = str4.Chars(le8 - 1)
                     Next
                     Dim strAngle As String = New String(chars)
                     RichTextBox2.Text = strAngle
@@ -182,7 +182,7 @@ Partial Public Class Form1
                 Dim dotna2 = 0
                 Dim dotte2 = 0
                 For s = 1 To RichTextBox2.Text.Length
-                    If CStr(RichTextBox2.Text.Chars(s - 1)) = "." Then
+                    If RichTextBox2.Text.Chars(s - 1) = "." Then
                         dotna2 = dotna2 + 1
                     End If
                     If dotna2 > 1 Then
@@ -192,7 +192,7 @@ Partial Public Class Form1
                 Next
                 ' Check if there are any other characters than 0 1 2 3 4 5 6 7 8 9 in Num2 textbox
                 For s = 1 To RichTextBox2.Text.Length
-                    If CStr(RichTextBox2.Text.Chars(s - 1)) <> "0" And CStr(RichTextBox2.Text.Chars(s - 1)) <> "1" And CStr(RichTextBox2.Text.Chars(s - 1)) <> "2" And CStr(RichTextBox2.Text.Chars(s - 1)) <> "3" And CStr(RichTextBox2.Text.Chars(s - 1)) <> "4" And CStr(RichTextBox2.Text.Chars(s - 1)) <> "5" And CStr(RichTextBox2.Text.Chars(s - 1)) <> "6" And CStr(RichTextBox2.Text.Chars(s - 1)) <> "7" And CStr(RichTextBox2.Text.Chars(s - 1)) <> "8" And CStr(RichTextBox2.Text.Chars(s - 1)) <> "9" And CStr(RichTextBox2.Text.Chars(s - 1)) <> "." Then
+                    If RichTextBox2.Text.Chars(s - 1) <> "0" And RichTextBox2.Text.Chars(s - 1) <> "1" And RichTextBox2.Text.Chars(s - 1) <> "2" And RichTextBox2.Text.Chars(s - 1) <> "3" And RichTextBox2.Text.Chars(s - 1) <> "4" And RichTextBox2.Text.Chars(s - 1) <> "5" And RichTextBox2.Text.Chars(s - 1) <> "6" And RichTextBox2.Text.Chars(s - 1) <> "7" And RichTextBox2.Text.Chars(s - 1) <> "8" And RichTextBox2.Text.Chars(s - 1) <> "9" And RichTextBox2.Text.Chars(s - 1) <> "." Then
                         dotte2 = dotte2 + 1
                     End If
                     If dotte2 > 0 Then
@@ -247,10 +247,10 @@ Partial Public Class Form1
                 Dim str5 As String = RichTextBox1.Text
                 '' Remove unwanted "." at the end:
                 Dim le9 As Integer = str5.Length
-                If CStr(str5.Chars((le9 - 1))) = "." Then
+                If str5.Chars(le9 - 1) = "." Then
                     Dim chars(le9 - 2) As Char
                     For le10 = 1 To le9 - 1
-                        chars(le10 - 1) = str5.Chars((le10 - 1))
+                        chars(le10 - 1) = str5.Chars(le10 - 1)
                     Next
                     Dim strAngle As String = New String(chars)
                     RichTextBox1.Text = strAngle
@@ -259,7 +259,7 @@ Partial Public Class Form1
                 Dim dotna = 0
                 Dim dotte = 0
                 For s = 1 To RichTextBox1.Text.Length
-                    If CStr(RichTextBox1.Text.Chars(s - 1)) = "." Then
+                    If RichTextBox1.Text.Chars(s - 1) = "." Then
                         dotna = dotna + 1
                     End If
                     If dotna > 1 Then
@@ -269,7 +269,7 @@ Partial Public Class Form1
                 Next
                 ' Check if there are any other characters than 0 1 2 3 4 5 6 7 8 9 in Num1 textbox
                 For s = 1 To RichTextBox1.Text.Length
-                    If CStr(RichTextBox1.Text.Chars(s - 1)) <> "0" And CStr(RichTextBox1.Text.Chars(s - 1)) <> "1" And CStr(RichTextBox1.Text.Chars(s - 1)) <> "2" And CStr(RichTextBox1.Text.Chars(s - 1)) <> "3" And CStr(RichTextBox1.Text.Chars(s - 1)) <> "4" And CStr(RichTextBox1.Text.Chars(s - 1)) <> "5" And CStr(RichTextBox1.Text.Chars(s - 1)) <> "6" And CStr(RichTextBox1.Text.Chars(s - 1)) <> "7" And CStr(RichTextBox1.Text.Chars(s - 1)) <> "8" And CStr(RichTextBox1.Text.Chars(s - 1)) <> "9" And CStr(RichTextBox1.Text.Chars(s - 1)) <> "." Then
+                    If RichTextBox1.Text.Chars(s - 1) <> "0" And RichTextBox1.Text.Chars(s - 1) <> "1" And RichTextBox1.Text.Chars(s - 1) <> "2" And RichTextBox1.Text.Chars(s - 1) <> "3" And RichTextBox1.Text.Chars(s - 1) <> "4" And RichTextBox1.Text.Chars(s - 1) <> "5" And RichTextBox1.Text.Chars(s - 1) <> "6" And RichTextBox1.Text.Chars(s - 1) <> "7" And RichTextBox1.Text.Chars(s - 1) <> "8" And RichTextBox1.Text.Chars(s - 1) <> "9" And RichTextBox1.Text.Chars(s - 1) <> "." Then
                         dotte = dotte + 1
                     End If
                     If dotte > 0 Then
@@ -284,10 +284,10 @@ Partial Public Class Form1
                 '' Remove unwanted "." at the end:
                 Dim str6 As String = RichTextBox2.Text
                 Dim le11 As Integer = str6.Length
-                If CStr(str6.Chars((le11 - 1))) = "." Then
+                If str6.Chars(le11 - 1) = "." Then
                     Dim chars(le11 - 2) As Char
                     For le12 = 1 To le11 - 1
-                        chars(le12 - 1) = str6.Chars((le12 - 1))
+                        chars(le12 - 1) = str6.Chars(le12 - 1)
                     Next
                     Dim strAngle As String = New String(chars)
                     RichTextBox2.Text = strAngle
@@ -296,7 +296,7 @@ Partial Public Class Form1
                 Dim dotna2 = 0
                 Dim dotte2 = 0
                 For s = 1 To RichTextBox2.Text.Length
-                    If CStr(RichTextBox2.Text.Chars(s - 1)) = "." Then
+                    If RichTextBox2.Text.Chars(s - 1) = "." Then
                         dotna2 = dotna2 + 1
                     End If
                     If dotna2 > 1 Then
@@ -306,7 +306,7 @@ Partial Public Class Form1
                 Next
                 ' Check if there are any other characters than 0 1 2 3 4 5 6 7 8 9 in Num2 textbox
                 For s = 1 To RichTextBox2.Text.Length
-                    If CStr(RichTextBox2.Text.Chars(s - 1)) <> "0" And CStr(RichTextBox2.Text.Chars(s - 1)) <> "1" And CStr(RichTextBox2.Text.Chars(s - 1)) <> "2" And CStr(RichTextBox2.Text.Chars(s - 1)) <> "3" And CStr(RichTextBox2.Text.Chars(s - 1)) <> "4" And CStr(RichTextBox2.Text.Chars(s - 1)) <> "5" And CStr(RichTextBox2.Text.Chars(s - 1)) <> "6" And CStr(RichTextBox2.Text.Chars(s - 1)) <> "7" And CStr(RichTextBox2.Text.Chars(s - 1)) <> "8" And CStr(RichTextBox2.Text.Chars(s - 1)) <> "9" And CStr(RichTextBox2.Text.Chars(s - 1)) <> "." Then
+                    If RichTextBox2.Text.Chars(s - 1) <> "0" And RichTextBox2.Text.Chars(s - 1) <> "1" And RichTextBox2.Text.Chars(s - 1) <> "2" And RichTextBox2.Text.Chars(s - 1) <> "3" And RichTextBox2.Text.Chars(s - 1) <> "4" And RichTextBox2.Text.Chars(s - 1) <> "5" And RichTextBox2.Text.Chars(s - 1) <> "6" And RichTextBox2.Text.Chars(s - 1) <> "7" And RichTextBox2.Text.Chars(s - 1) <> "8" And RichTextBox2.Text.Chars(s - 1) <> "9" And RichTextBox2.Text.Chars(s - 1) <> "." Then
                         dotte2 = dotte2 + 1
                     End If
                     If dotte2 > 0 Then
@@ -349,10 +349,10 @@ Partial Public Class Form1
             Dim str7 As String = RichTextBox1.Text
             '' Remove unwanted "." at the end:
             Dim le12 As Integer = str7.Length
-            If CStr(str7.Chars((le12 - 1))) = "." Then
+            If str7.Chars(le12 - 1) = "." Then
                 Dim chars(le12 - 2) As Char
                 For le13 = 1 To le12 - 1
-                    chars(le13 - 1) = str7.Chars((le13 - 1))
+                    chars(le13 - 1) = str7.Chars(le13 - 1)
                 Next
                 Dim strAngle As String = New String(chars)
                 RichTextBox1.Text = strAngle
@@ -361,7 +361,7 @@ Partial Public Class Form1
             Dim dotna = 0
             Dim dotte = 0
             For s = 1 To RichTextBox1.Text.Length
-                If CStr(RichTextBox1.Text.Chars(s - 1)) = "." Then
+                If RichTextBox1.Text.Chars(s - 1) = "." Then
                     dotna = dotna + 1
                 End If
                 If dotna > 1 Then
@@ -371,7 +371,7 @@ Partial Public Class Form1
             Next
             ' Check if there are any other characters than 0 1 2 3 4 5 6 7 8 9 in Num1 textbox
             For s = 1 To RichTextBox1.Text.Length
-                If CStr(RichTextBox1.Text.Chars(s - 1)) <> "0" And CStr(RichTextBox1.Text.Chars(s - 1)) <> "1" And CStr(RichTextBox1.Text.Chars(s - 1)) <> "2" And CStr(RichTextBox1.Text.Chars(s - 1)) <> "3" And CStr(RichTextBox1.Text.Chars(s - 1)) <> "4" And CStr(RichTextBox1.Text.Chars(s - 1)) <> "5" And CStr(RichTextBox1.Text.Chars(s - 1)) <> "6" And CStr(RichTextBox1.Text.Chars(s - 1)) <> "7" And CStr(RichTextBox1.Text.Chars(s - 1)) <> "8" And CStr(RichTextBox1.Text.Chars(s - 1)) <> "9" And CStr(RichTextBox1.Text.Chars(s - 1)) <> "." Then
+                If RichTextBox1.Text.Chars(s - 1) <> "0" And RichTextBox1.Text.Chars(s - 1) <> "1" And RichTextBox1.Text.Chars(s - 1) <> "2" And RichTextBox1.Text.Chars(s - 1) <> "3" And RichTextBox1.Text.Chars(s - 1) <> "4" And RichTextBox1.Text.Chars(s - 1) <> "5" And RichTextBox1.Text.Chars(s - 1) <> "6" And RichTextBox1.Text.Chars(s - 1) <> "7" And RichTextBox1.Text.Chars(s - 1) <> "8" And RichTextBox1.Text.Chars(s - 1) <> "9" And RichTextBox1.Text.Chars(s - 1) <> "." Then
                     dotte = dotte + 1
                 End If
                 If dotte > 0 Then
@@ -386,10 +386,10 @@ Partial Public Class Form1
             '' Remove unwanted "." at the end:
             Dim str8 As String = RichTextBox2.Text
             Dim le14 As Integer = str8.Length
-            If CStr(str8.Chars((le14 - 1))) = "." Then
+            If str8.Chars(le14 - 1) = "." Then
                 Dim chars(le14 - 2) As Char
                 For le15 = 1 To le14 - 1
-                    chars(le15 - 1) = str8.Chars((le15 - 1))
+                    chars(le15 - 1) = str8.Chars(le15 - 1)
                 Next
                 Dim strAngle As String = New String(chars)
                 RichTextBox2.Text = strAngle
@@ -398,7 +398,7 @@ Partial Public Class Form1
             Dim dotna2 = 0
             Dim dotte2 = 0
             For s = 1 To RichTextBox2.Text.Length
-                If CStr(RichTextBox2.Text.Chars(s - 1)) = "." Then
+                If RichTextBox2.Text.Chars(s - 1) = "." Then
                     dotna2 = dotna2 + 1
                 End If
                 If dotna2 > 1 Then
@@ -408,7 +408,7 @@ Partial Public Class Form1
             Next
             ' Check if there are any other characters than 0 1 2 3 4 5 6 7 8 9 in Num2 textbox
             For s = 1 To RichTextBox2.Text.Length
-                If CStr(RichTextBox2.Text.Chars(s - 1)) <> "0" And CStr(RichTextBox2.Text.Chars(s - 1)) <> "1" And CStr(RichTextBox2.Text.Chars(s - 1)) <> "2" And CStr(RichTextBox2.Text.Chars(s - 1)) <> "3" And CStr(RichTextBox2.Text.Chars(s - 1)) <> "4" And CStr(RichTextBox2.Text.Chars(s - 1)) <> "5" And CStr(RichTextBox2.Text.Chars(s - 1)) <> "6" And CStr(RichTextBox2.Text.Chars(s - 1)) <> "7" And CStr(RichTextBox2.Text.Chars(s - 1)) <> "8" And CStr(RichTextBox2.Text.Chars(s - 1)) <> "9" And CStr(RichTextBox2.Text.Chars(s - 1)) <> "." Then
+                If RichTextBox2.Text.Chars(s - 1) <> "0" And RichTextBox2.Text.Chars(s - 1) <> "1" And RichTextBox2.Text.Chars(s - 1) <> "2" And RichTextBox2.Text.Chars(s - 1) <> "3" And RichTextBox2.Text.Chars(s - 1) <> "4" And RichTextBox2.Text.Chars(s - 1) <> "5" And RichTextBox2.Text.Chars(s - 1) <> "6" And RichTextBox2.Text.Chars(s - 1) <> "7" And RichTextBox2.Text.Chars(s - 1) <> "8" And RichTextBox2.Text.Chars(s - 1) <> "9" And RichTextBox2.Text.Chars(s - 1) <> "." Then
                     dotte2 = dotte2 + 1
                 End If
                 If dotte2 > 0 Then
@@ -454,10 +454,10 @@ Partial Public Class Form1
                 Dim str8 As String = RichTextBox1.Text
                 '' Remove unwanted "." at the end:
                 Dim le14 As Integer = str8.Length
-                If CStr(str8.Chars((le14 - 1))) = "." Then
+                If str8.Chars(le14 - 1) = "." Then
                     Dim chars(le14 - 2) As Char
                     For le15 = 1 To le14 - 1
-                        chars(le15 - 1) = str8.Chars((le15 - 1))
+                        chars(le15 - 1) = str8.Chars(le15 - 1)
                     Next
                     Dim strAngle As String = New String(chars)
                     RichTextBox1.Text = strAngle
@@ -466,7 +466,7 @@ Partial Public Class Form1
                 Dim dotna = 0
                 Dim dotte = 0
                 For s = 1 To RichTextBox1.Text.Length
-                    If CStr(RichTextBox1.Text.Chars(s - 1)) = "." Then
+                    If RichTextBox1.Text.Chars(s - 1) = "." Then
                         dotna = dotna + 1
                     End If
                     If dotna > 1 Then
@@ -476,7 +476,7 @@ Partial Public Class Form1
                 Next
                 ' Check if there are any other characters than 0 1 2 3 4 5 6 7 8 9 in Num1 textbox
                 For s = 1 To RichTextBox1.Text.Length
-                    If CStr(RichTextBox1.Text.Chars(s - 1)) <> "0" And CStr(RichTextBox1.Text.Chars(s - 1)) <> "1" And CStr(RichTextBox1.Text.Chars(s - 1)) <> "2" And CStr(RichTextBox1.Text.Chars(s - 1)) <> "3" And CStr(RichTextBox1.Text.Chars(s - 1)) <> "4" And CStr(RichTextBox1.Text.Chars(s - 1)) <> "5" And CStr(RichTextBox1.Text.Chars(s - 1)) <> "6" And CStr(RichTextBox1.Text.Chars(s - 1)) <> "7" And CStr(RichTextBox1.Text.Chars(s - 1)) <> "8" And CStr(RichTextBox1.Text.Chars(s - 1)) <> "9" And CStr(RichTextBox1.Text.Chars(s - 1)) <> "." Then
+                    If RichTextBox1.Text.Chars(s - 1) <> "0" And RichTextBox1.Text.Chars(s - 1) <> "1" And RichTextBox1.Text.Chars(s - 1) <> "2" And RichTextBox1.Text.Chars(s - 1) <> "3" And RichTextBox1.Text.Chars(s - 1) <> "4" And RichTextBox1.Text.Chars(s - 1) <> "5" And RichTextBox1.Text.Chars(s - 1) <> "6" And RichTextBox1.Text.Chars(s - 1) <> "7" And RichTextBox1.Text.Chars(s - 1) <> "8" And RichTextBox1.Text.Chars(s - 1) <> "9" And RichTextBox1.Text.Chars(s - 1) <> "." Then
                         dotte = dotte + 1
                     End If
                     If dotte > 0 Then
@@ -491,10 +491,10 @@ Partial Public Class Form1
                 '' Remove unwanted "." at the end:
                 Dim str9 As String = RichTextBox2.Text
                 Dim le16 As Integer = str9.Length
-                If CStr(str9.Chars((le16 - 1))) = "." Then
+                If str9.Chars(le16 - 1) = "." Then
                     Dim chars(le16 - 2) As Char
                     For le17 = 1 To le16 - 1
-                        chars(le17 - 1) = str9.Chars((le17 - 1))
+                        chars(le17 - 1) = str9.Chars(le17 - 1)
                     Next
                     Dim strAngle As String = New String(chars)
                     RichTextBox2.Text = strAngle
@@ -503,7 +503,7 @@ Partial Public Class Form1
                 Dim dotna2 = 0
                 Dim dotte2 = 0
                 For s = 1 To RichTextBox2.Text.Length
-                    If CStr(RichTextBox2.Text.Chars(s - 1)) = "." Then
+                    If RichTextBox2.Text.Chars(s - 1) = "." Then
                         dotna2 = dotna2 + 1
                     End If
                     If dotna2 > 1 Then
@@ -513,7 +513,7 @@ Partial Public Class Form1
                 Next
                 ' Check if there are any other characters than 0 1 2 3 4 5 6 7 8 9 in Num2 textbox
                 For s = 1 To RichTextBox2.Text.Length
-                    If CStr(RichTextBox2.Text.Chars(s - 1)) <> "0" And CStr(RichTextBox2.Text.Chars(s - 1)) <> "1" And CStr(RichTextBox2.Text.Chars(s - 1)) <> "2" And CStr(RichTextBox2.Text.Chars(s - 1)) <> "3" And CStr(RichTextBox2.Text.Chars(s - 1)) <> "4" And CStr(RichTextBox2.Text.Chars(s - 1)) <> "5" And CStr(RichTextBox2.Text.Chars(s - 1)) <> "6" And CStr(RichTextBox2.Text.Chars(s - 1)) <> "7" And CStr(RichTextBox2.Text.Chars(s - 1)) <> "8" And CStr(RichTextBox2.Text.Chars(s - 1)) <> "9" And CStr(RichTextBox2.Text.Chars(s - 1)) <> "." Then
+                    If RichTextBox2.Text.Chars(s - 1) <> "0" And RichTextBox2.Text.Chars(s - 1) <> "1" And RichTextBox2.Text.Chars(s - 1) <> "2" And RichTextBox2.Text.Chars(s - 1) <> "3" And RichTextBox2.Text.Chars(s - 1) <> "4" And RichTextBox2.Text.Chars(s - 1) <> "5" And RichTextBox2.Text.Chars(s - 1) <> "6" And RichTextBox2.Text.Chars(s - 1) <> "7" And RichTextBox2.Text.Chars(s - 1) <> "8" And RichTextBox2.Text.Chars(s - 1) <> "9" And RichTextBox2.Text.Chars(s - 1) <> "." Then
                         dotte2 = dotte2 + 1
                     End If
                     If dotte2 > 0 Then
@@ -618,10 +618,10 @@ Partial Public Class Form1
                 Dim str9 As String = RichTextBox1.Text
                 '' Remove unwanted "." at the end:
                 Dim le16 As Integer = str9.Length
-                If CStr(str9.Chars((le16 - 1))) = "." Then
+                If str9.Chars(le16 - 1) = "." Then
                     Dim chars(le16 - 2) As Char
                     For le17 = 1 To le16 - 1
-                        chars(le17 - 1) = str9.Chars((le17 - 1))
+                        chars(le17 - 1) = str9.Chars(le17 - 1)
                     Next
                     Dim strAngle As String = New String(chars)
                     RichTextBox1.Text = strAngle
@@ -630,7 +630,7 @@ Partial Public Class Form1
                 Dim dotna3 = 0
                 Dim dotte3 = 0
                 For s = 1 To RichTextBox1.Text.Length
-                    If CStr(RichTextBox1.Text.Chars(s - 1)) = "." Then
+                    If RichTextBox1.Text.Chars(s - 1) = "." Then
                         dotna3 = dotna3 + 1
                     End If
                     If dotna3 > 1 Then
@@ -640,7 +640,7 @@ Partial Public Class Form1
                 Next
                 ' Check if there are any other characters than 0 1 2 3 4 5 6 7 8 9 in Num1 textbox
                 For s = 1 To RichTextBox1.Text.Length
-                    If CStr(RichTextBox1.Text.Chars(s - 1)) <> "0" And CStr(RichTextBox1.Text.Chars(s - 1)) <> "1" And CStr(RichTextBox1.Text.Chars(s - 1)) <> "2" And CStr(RichTextBox1.Text.Chars(s - 1)) <> "3" And CStr(RichTextBox1.Text.Chars(s - 1)) <> "4" And CStr(RichTextBox1.Text.Chars(s - 1)) <> "5" And CStr(RichTextBox1.Text.Chars(s - 1)) <> "6" And CStr(RichTextBox1.Text.Chars(s - 1)) <> "7" And CStr(RichTextBox1.Text.Chars(s - 1)) <> "8" And CStr(RichTextBox1.Text.Chars(s - 1)) <> "9" And CStr(RichTextBox1.Text.Chars(s - 1)) <> "." Then
+                    If RichTextBox1.Text.Chars(s - 1) <> "0" And RichTextBox1.Text.Chars(s - 1) <> "1" And RichTextBox1.Text.Chars(s - 1) <> "2" And RichTextBox1.Text.Chars(s - 1) <> "3" And RichTextBox1.Text.Chars(s - 1) <> "4" And RichTextBox1.Text.Chars(s - 1) <> "5" And RichTextBox1.Text.Chars(s - 1) <> "6" And RichTextBox1.Text.Chars(s - 1) <> "7" And RichTextBox1.Text.Chars(s - 1) <> "8" And RichTextBox1.Text.Chars(s - 1) <> "9" And RichTextBox1.Text.Chars(s - 1) <> "." Then
                         dotte3 = dotte3 + 1
                     End If
                     If dotte3 > 0 Then
@@ -655,10 +655,10 @@ Partial Public Class Form1
                 '' Remove unwanted "." at the end:
                 Dim str10 As String = RichTextBox2.Text
                 Dim le18 As Integer = str10.Length
-                If CStr(str10.Chars((le18 - 1))) = "." Then
+                If str10.Chars(le18 - 1) = "." Then
                     Dim chars(le18 - 2) As Char
                     For le19 = 1 To le18 - 1
-                        chars(le19 - 1) = str10.Chars((le19 - 1))
+                        chars(le19 - 1) = str10.Chars(le19 - 1)
                     Next
                     Dim strAngle As String = New String(chars)
                     RichTextBox2.Text = strAngle
@@ -667,7 +667,7 @@ Partial Public Class Form1
                 Dim dotna4 = 0
                 Dim dotte4 = 0
                 For s = 1 To RichTextBox2.Text.Length
-                    If CStr(RichTextBox2.Text.Chars(s - 1)) = "." Then
+                    If RichTextBox2.Text.Chars(s - 1) = "." Then
                         dotna4 = dotna4 + 1
                     End If
                     If dotna4 > 1 Then
@@ -677,7 +677,7 @@ Partial Public Class Form1
                 Next
                 ' Check if there are any other characters than 0 1 2 3 4 5 6 7 8 9 in Num2 textbox
                 For s = 1 To RichTextBox2.Text.Length
-                    If CStr(RichTextBox2.Text.Chars(s - 1)) <> "0" And CStr(RichTextBox2.Text.Chars(s - 1)) <> "1" And CStr(RichTextBox2.Text.Chars(s - 1)) <> "2" And CStr(RichTextBox2.Text.Chars(s - 1)) <> "3" And CStr(RichTextBox2.Text.Chars(s - 1)) <> "4" And CStr(RichTextBox2.Text.Chars(s - 1)) <> "5" And CStr(RichTextBox2.Text.Chars(s - 1)) <> "6" And CStr(RichTextBox2.Text.Chars(s - 1)) <> "7" And CStr(RichTextBox2.Text.Chars(s - 1)) <> "8" And CStr(RichTextBox2.Text.Chars(s - 1)) <> "9" And CStr(RichTextBox2.Text.Chars(s - 1)) <> "." Then
+                    If RichTextBox2.Text.Chars(s - 1) <> "0" And RichTextBox2.Text.Chars(s - 1) <> "1" And RichTextBox2.Text.Chars(s - 1) <> "2" And RichTextBox2.Text.Chars(s - 1) <> "3" And RichTextBox2.Text.Chars(s - 1) <> "4" And RichTextBox2.Text.Chars(s - 1) <> "5" And RichTextBox2.Text.Chars(s - 1) <> "6" And RichTextBox2.Text.Chars(s - 1) <> "7" And RichTextBox2.Text.Chars(s - 1) <> "8" And RichTextBox2.Text.Chars(s - 1) <> "9" And RichTextBox2.Text.Chars(s - 1) <> "." Then
                         dotte4 = dotte4 + 1
                     End If
                     If dotte4 > 0 Then
@@ -703,10 +703,10 @@ Partial Public Class Form1
                 Dim str10 As String = RichTextBox1.Text
                 '' Remove unwanted "." at the end:
                 Dim le17 As Integer = str10.Length
-                If CStr(str10.Chars((le17 - 1))) = "." Then
+                If str10.Chars(le17 - 1) = "." Then
                     Dim chars(le17 - 2) As Char
                     For le18 = 1 To le17 - 1
-                        chars(le18 - 1) = str10.Chars((le18 - 1))
+                        chars(le18 - 1) = str10.Chars(le18 - 1)
                     Next
                     Dim strAngle As String = New String(chars)
                     RichTextBox1.Text = strAngle
@@ -715,7 +715,7 @@ Partial Public Class Form1
                 Dim dotna = 0
                 Dim dotte = 0
                 For s = 1 To RichTextBox1.Text.Length
-                    If CStr(RichTextBox1.Text.Chars(s - 1)) = "." Then
+                    If RichTextBox1.Text.Chars(s - 1) = "." Then
                         dotna = dotna + 1
                     End If
                     If dotna > 1 Then
@@ -725,7 +725,7 @@ Partial Public Class Form1
                 Next
                 ' Check if there are any other characters than 0 1 2 3 4 5 6 7 8 9 in Num1 textbox
                 For s = 1 To RichTextBox1.Text.Length
-                    If CStr(RichTextBox1.Text.Chars(s - 1)) <> "0" And CStr(RichTextBox1.Text.Chars(s - 1)) <> "1" And CStr(RichTextBox1.Text.Chars(s - 1)) <> "2" And CStr(RichTextBox1.Text.Chars(s - 1)) <> "3" And CStr(RichTextBox1.Text.Chars(s - 1)) <> "4" And CStr(RichTextBox1.Text.Chars(s - 1)) <> "5" And CStr(RichTextBox1.Text.Chars(s - 1)) <> "6" And CStr(RichTextBox1.Text.Chars(s - 1)) <> "7" And CStr(RichTextBox1.Text.Chars(s - 1)) <> "8" And CStr(RichTextBox1.Text.Chars(s - 1)) <> "9" And CStr(RichTextBox1.Text.Chars(s - 1)) <> "." Then
+                    If RichTextBox1.Text.Chars(s - 1) <> "0" And RichTextBox1.Text.Chars(s - 1) <> "1" And RichTextBox1.Text.Chars(s - 1) <> "2" And RichTextBox1.Text.Chars(s - 1) <> "3" And RichTextBox1.Text.Chars(s - 1) <> "4" And RichTextBox1.Text.Chars(s - 1) <> "5" And RichTextBox1.Text.Chars(s - 1) <> "6" And RichTextBox1.Text.Chars(s - 1) <> "7" And RichTextBox1.Text.Chars(s - 1) <> "8" And RichTextBox1.Text.Chars(s - 1) <> "9" And RichTextBox1.Text.Chars(s - 1) <> "." Then
                         dotte = dotte + 1
                     End If
                     If dotte > 0 Then
@@ -740,10 +740,10 @@ Partial Public Class Form1
                 '' Remove unwanted "." at the end:
                 Dim str11 As String = RichTextBox2.Text
                 Dim le19 As Integer = str11.Length
-                If CStr(str11.Chars((le19 - 1))) = "." Then
+                If str11.Chars(le19 - 1) = "." Then
                     Dim chars(le19 - 2) As Char
                     For le20 = 1 To le19 - 1
-                        chars(le20 - 1) = str11.Chars((le20 - 1))
+                        chars(le20 - 1) = str11.Chars(le20 - 1)
                     Next
                     Dim strAngle As String = New String(chars)
                     RichTextBox2.Text = strAngle
@@ -752,7 +752,7 @@ Partial Public Class Form1
                 Dim dotna2 = 0
                 Dim dotte2 = 0
                 For s = 1 To RichTextBox2.Text.Length
-                    If CStr(RichTextBox2.Text.Chars(s - 1)) = "." Then
+                    If RichTextBox2.Text.Chars(s - 1) = "." Then
                         dotna2 = dotna2 + 1
                     End If
                     If dotna2 > 1 Then
@@ -762,7 +762,7 @@ Partial Public Class Form1
                 Next
                 ' Check if there are any other characters than 0 1 2 3 4 5 6 7 8 9 in Num2 textbox
                 For s = 1 To RichTextBox2.Text.Length
-                    If CStr(RichTextBox2.Text.Chars(s - 1)) <> "0" And CStr(RichTextBox2.Text.Chars(s - 1)) <> "1" And CStr(RichTextBox2.Text.Chars(s - 1)) <> "2" And CStr(RichTextBox2.Text.Chars(s - 1)) <> "3" And CStr(RichTextBox2.Text.Chars(s - 1)) <> "4" And CStr(RichTextBox2.Text.Chars(s - 1)) <> "5" And CStr(RichTextBox2.Text.Chars(s - 1)) <> "6" And CStr(RichTextBox2.Text.Chars(s - 1)) <> "7" And CStr(RichTextBox2.Text.Chars(s - 1)) <> "8" And CStr(RichTextBox2.Text.Chars(s - 1)) <> "9" Then
+                    If RichTextBox2.Text.Chars(s - 1) <> "0" And RichTextBox2.Text.Chars(s - 1) <> "1" And RichTextBox2.Text.Chars(s - 1) <> "2" And RichTextBox2.Text.Chars(s - 1) <> "3" And RichTextBox2.Text.Chars(s - 1) <> "4" And RichTextBox2.Text.Chars(s - 1) <> "5" And RichTextBox2.Text.Chars(s - 1) <> "6" And RichTextBox2.Text.Chars(s - 1) <> "7" And RichTextBox2.Text.Chars(s - 1) <> "8" And RichTextBox2.Text.Chars(s - 1) <> "9" Then
                         dotte2 = dotte2 + 1
                     End If
                     If dotte2 > 0 Then
@@ -788,10 +788,10 @@ Partial Public Class Form1
                 Dim str11 As String = RichTextBox1.Text
                 '' Remove unwanted "." at the end:
                 Dim le18 As Integer = str11.Length
-                If CStr(str11.Chars((le18 - 1))) = "." Then
+                If str11.Chars(le18 - 1) = "." Then
                     Dim chars(le18 - 2) As Char
                     For le19 = 1 To le18 - 1
-                        chars(le19 - 1) = str11.Chars((le19 - 1))
+                        chars(le19 - 1) = str11.Chars(le19 - 1)
                     Next
                     Dim strAngle As String = New String(chars)
                     RichTextBox1.Text = strAngle
@@ -800,7 +800,7 @@ Partial Public Class Form1
                 Dim dotna = 0
                 Dim dotte = 0
                 For s = 1 To RichTextBox1.Text.Length
-                    If CStr(RichTextBox1.Text.Chars(s - 1)) = "." Then
+                    If RichTextBox1.Text.Chars(s - 1) = "." Then
                         dotna = dotna + 1
                     End If
                     If dotna > 1 Then
@@ -810,7 +810,7 @@ Partial Public Class Form1
                 Next
                 ' Check if there are any other characters than 0 1 2 3 4 5 6 7 8 9 in Num1 textbox
                 For s = 1 To RichTextBox1.Text.Length
-                    If CStr(RichTextBox1.Text.Chars(s - 1)) <> "0" And CStr(RichTextBox1.Text.Chars(s - 1)) <> "1" And CStr(RichTextBox1.Text.Chars(s - 1)) <> "2" And CStr(RichTextBox1.Text.Chars(s - 1)) <> "3" And CStr(RichTextBox1.Text.Chars(s - 1)) <> "4" And CStr(RichTextBox1.Text.Chars(s - 1)) <> "5" And CStr(RichTextBox1.Text.Chars(s - 1)) <> "6" And CStr(RichTextBox1.Text.Chars(s - 1)) <> "7" And CStr(RichTextBox1.Text.Chars(s - 1)) <> "8" And CStr(RichTextBox1.Text.Chars(s - 1)) <> "9" And CStr(RichTextBox1.Text.Chars(s - 1)) <> "." Then
+                    If RichTextBox1.Text.Chars(s - 1) <> "0" And RichTextBox1.Text.Chars(s - 1) <> "1" And RichTextBox1.Text.Chars(s - 1) <> "2" And RichTextBox1.Text.Chars(s - 1) <> "3" And RichTextBox1.Text.Chars(s - 1) <> "4" And RichTextBox1.Text.Chars(s - 1) <> "5" And RichTextBox1.Text.Chars(s - 1) <> "6" And RichTextBox1.Text.Chars(s - 1) <> "7" And RichTextBox1.Text.Chars(s - 1) <> "8" And RichTextBox1.Text.Chars(s - 1) <> "9" And RichTextBox1.Text.Chars(s - 1) <> "." Then
                         dotte = dotte + 1
                     End If
                     If dotte > 0 Then
@@ -825,10 +825,10 @@ Partial Public Class Form1
                 '' Remove unwanted "." at the end:
                 Dim str12 As String = RichTextBox2.Text
                 Dim le20 As Integer = str12.Length
-                If CStr(str12.Chars((le20 - 1))) = "." Then
+                If str12.Chars(le20 - 1) = "." Then
                     Dim chars(le20 - 2) As Char
                     For le21 = 1 To le20 - 1
-                        chars(le21 - 1) = str12.Chars((le21 - 1))
+                        chars(le21 - 1) = str12.Chars(le21 - 1)
                     Next
                     Dim strAngle As String = New String(chars)
                     RichTextBox2.Text = strAngle
@@ -838,7 +838,7 @@ Partial Public Class Form1
                 Dim dotte2 = 0
                 Dim againsqrt = 0
                 For s = 1 To RichTextBox2.Text.Length
-                    If CStr(RichTextBox2.Text.Chars(s - 1)) = "." Then
+                    If RichTextBox2.Text.Chars(s - 1) = "." Then
                         dotna2 = dotna2 + 1
                     End If
                     If dotna2 > 1 Then
@@ -848,7 +848,7 @@ Partial Public Class Form1
                 Next
                 ' Check if there are any other characters than 0 1 2 3 4 5 6 7 8 9 in Num2 textbox
                 For s = 1 To RichTextBox2.Text.Length
-                    If CStr(RichTextBox2.Text.Chars(s - 1)) <> "0" And CStr(RichTextBox2.Text.Chars(s - 1)) <> "1" And CStr(RichTextBox2.Text.Chars(s - 1)) <> "2" And CStr(RichTextBox2.Text.Chars(s - 1)) <> "3" And CStr(RichTextBox2.Text.Chars(s - 1)) <> "4" And CStr(RichTextBox2.Text.Chars(s - 1)) <> "5" And CStr(RichTextBox2.Text.Chars(s - 1)) <> "6" And CStr(RichTextBox2.Text.Chars(s - 1)) <> "7" And CStr(RichTextBox2.Text.Chars(s - 1)) <> "8" And CStr(RichTextBox2.Text.Chars(s - 1)) <> "9" Then
+                    If RichTextBox2.Text.Chars(s - 1) <> "0" And RichTextBox2.Text.Chars(s - 1) <> "1" And RichTextBox2.Text.Chars(s - 1) <> "2" And RichTextBox2.Text.Chars(s - 1) <> "3" And RichTextBox2.Text.Chars(s - 1) <> "4" And RichTextBox2.Text.Chars(s - 1) <> "5" And RichTextBox2.Text.Chars(s - 1) <> "6" And RichTextBox2.Text.Chars(s - 1) <> "7" And RichTextBox2.Text.Chars(s - 1) <> "8" And RichTextBox2.Text.Chars(s - 1) <> "9" Then
                         dotte2 = dotte2 + 1
                     End If
                     If dotte2 > 0 Then
@@ -900,10 +900,10 @@ Partial Public Class Form1
                 Dim str14 As String = RichTextBox1.Text
                 '' Remove unwanted "." at the end:
                 Dim le20 As Integer = str14.Length
-                If CStr(str14.Chars((le20 - 1))) = "." Then
+                If str14.Chars(le20 - 1) = "." Then
                     Dim chars(le20 - 2) As Char
                     For le21 = 1 To le20 - 1
-                        chars(le21 - 1) = str14.Chars((le21 - 1))
+                        chars(le21 - 1) = str14.Chars(le21 - 1)
                     Next
                     Dim strAngle As String = New String(chars)
                     RichTextBox1.Text = strAngle
@@ -912,7 +912,7 @@ Partial Public Class Form1
                 Dim dotna = 0
                 Dim dotte = 0
                 For s = 1 To RichTextBox1.Text.Length
-                    If CStr(RichTextBox1.Text.Chars(s - 1)) = "." Then
+                    If RichTextBox1.Text.Chars(s - 1) = "." Then
                         dotna = dotna + 1
                     End If
                     If dotna > 1 Then
@@ -922,7 +922,7 @@ Partial Public Class Form1
                 Next
                 ' Check if there are any other characters than 0 1 2 3 4 5 6 7 8 9 in Num1 textbox
                 For s = 1 To RichTextBox1.Text.Length
-                    If CStr(RichTextBox1.Text.Chars(s - 1)) <> "0" And CStr(RichTextBox1.Text.Chars(s - 1)) <> "1" And CStr(RichTextBox1.Text.Chars(s - 1)) <> "2" And CStr(RichTextBox1.Text.Chars(s - 1)) <> "3" And CStr(RichTextBox1.Text.Chars(s - 1)) <> "4" And CStr(RichTextBox1.Text.Chars(s - 1)) <> "5" And CStr(RichTextBox1.Text.Chars(s - 1)) <> "6" And CStr(RichTextBox1.Text.Chars(s - 1)) <> "7" And CStr(RichTextBox1.Text.Chars(s - 1)) <> "8" And CStr(RichTextBox1.Text.Chars(s - 1)) <> "9" Then
+                    If RichTextBox1.Text.Chars(s - 1) <> "0" And RichTextBox1.Text.Chars(s - 1) <> "1" And RichTextBox1.Text.Chars(s - 1) <> "2" And RichTextBox1.Text.Chars(s - 1) <> "3" And RichTextBox1.Text.Chars(s - 1) <> "4" And RichTextBox1.Text.Chars(s - 1) <> "5" And RichTextBox1.Text.Chars(s - 1) <> "6" And RichTextBox1.Text.Chars(s - 1) <> "7" And RichTextBox1.Text.Chars(s - 1) <> "8" And RichTextBox1.Text.Chars(s - 1) <> "9" Then
                         dotte = dotte + 1
                     End If
                     If dotte > 0 Then
@@ -937,10 +937,10 @@ Partial Public Class Form1
                 '' Remove unwanted "." at the end:
                 Dim str15 As String = RichTextBox2.Text
                 Dim le22 As Integer = str15.Length
-                If CStr(str15.Chars((le22 - 1))) = "." Then
+                If str15.Chars(le22 - 1) = "." Then
                     Dim chars(le22 - 2) As Char
                     For le23 = 1 To le22 - 1
-                        chars(le23 - 1) = str15.Chars((le23 - 1))
+                        chars(le23 - 1) = str15.Chars(le23 - 1)
                     Next
                     Dim strAngle As String = New String(chars)
                     RichTextBox2.Text = strAngle
@@ -950,7 +950,7 @@ Partial Public Class Form1
                 Dim dotte2 = 0
                 Dim dotst3 As Integer = 0
                 For s = 1 To RichTextBox2.Text.Length
-                    If CStr(RichTextBox2.Text.Chars(s - 1)) = "." Then
+                    If RichTextBox2.Text.Chars(s - 1) = "." Then
                         dotna2 = dotna2 + 1
                     End If
                     If dotna2 > 1 Then
@@ -960,7 +960,7 @@ Partial Public Class Form1
                 Next
                 ' Check if there are any other characters than 0 1 2 3 4 5 6 7 8 9 in Num2 textbox
                 For s = 1 To RichTextBox2.Text.Length
-                    If CStr(RichTextBox2.Text.Chars(s - 1)) <> "0" And CStr(RichTextBox2.Text.Chars(s - 1)) <> "1" And CStr(RichTextBox2.Text.Chars(s - 1)) <> "2" And CStr(RichTextBox2.Text.Chars(s - 1)) <> "3" And CStr(RichTextBox2.Text.Chars(s - 1)) <> "4" And CStr(RichTextBox2.Text.Chars(s - 1)) <> "5" And CStr(RichTextBox2.Text.Chars(s - 1)) <> "6" And CStr(RichTextBox2.Text.Chars(s - 1)) <> "7" And CStr(RichTextBox2.Text.Chars(s - 1)) <> "8" And CStr(RichTextBox2.Text.Chars(s - 1)) <> "9" Then
+                    If RichTextBox2.Text.Chars(s - 1) <> "0" And RichTextBox2.Text.Chars(s - 1) <> "1" And RichTextBox2.Text.Chars(s - 1) <> "2" And RichTextBox2.Text.Chars(s - 1) <> "3" And RichTextBox2.Text.Chars(s - 1) <> "4" And RichTextBox2.Text.Chars(s - 1) <> "5" And RichTextBox2.Text.Chars(s - 1) <> "6" And RichTextBox2.Text.Chars(s - 1) <> "7" And RichTextBox2.Text.Chars(s - 1) <> "8" And RichTextBox2.Text.Chars(s - 1) <> "9" Then
                         dotte2 = dotte2 + 1
                     End If
                     If dotte2 > 0 Then
@@ -977,7 +977,7 @@ Partial Public Class Form1
                 Me.Close()
             End Try
         End If
-        Me.Label4.Visible = 0
+        Me.Label4.Visible = False
         Me.Cursor = Cursors.Default
         All.WorkerSupportsCancellation = True
         All.CancelAsync()
