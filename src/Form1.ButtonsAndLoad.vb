@@ -314,10 +314,8 @@ Partial Public Class Form1
                 RichTextBox1.SelectionStart = RichTextBox1.Text.Length
             End If
         End If
-        Dim LN1 As String
-        LN1 = RichTextBox1.Text
         ' In VB an empty string equals vbNullString, so this catches an empty box.
-        If LN1 = vbNullString Then
+        If RichTextBox1.Text = vbNullString Then
             RichTextBox1.Text = "0"
         End If
     End Sub

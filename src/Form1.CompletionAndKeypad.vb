@@ -100,14 +100,12 @@ Partial Public Class Form1
                 If System.IO.File.Exists(sFilePath) = True Then
 
 
-                    Dim objReader As String
                     Dim lines As String() = System.IO.File.ReadAllLines(sFilePath)
                     ' The file needs at least three lines, and the third holds the version number.
-                    objReader = lines(2)
                     ' Val reads the leading number of the line and gives 0 when there is none. The
                     ' comparison with Version is exact, so any other value, an older one included,
                     ' is reported as an available version.
-                    If Val(objReader) = Version Then
+                    If Val(lines(2)) = Version Then
                         updateCheckResult = 1
                     Else
                         updateCheckResult = 2
@@ -298,11 +296,9 @@ Partial Public Class Form1
             End If
 
         End If
-        Dim pp As String
-        pp = RichTextBox2.Text
         ' In Visual Basic an empty string compares equal to Nothing, so this puts "0" back
         ' whenever the box has ended up empty.
-        If pp = Nothing Then
+        If RichTextBox2.Text = Nothing Then
             RichTextBox2.Text = "0"
         End If
     End Sub

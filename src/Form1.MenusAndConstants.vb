@@ -125,23 +125,17 @@ Partial Public Class Form1
                 ' Empty fields skip SetText, which rejects empty text. The clipboard then keeps
                 ' what it held before.
                 If RichTextBox1.Text.Length <> 0 Then
-                    Dim s As String
-                    s = RichTextBox1.Text
-                    My.Computer.Clipboard.SetText(s)
+                    My.Computer.Clipboard.SetText(RichTextBox1.Text)
                     RichTextBox1.Text = ""
                 End If
             ElseIf selectedBox = 2 Then
                 If RichTextBox2.Text.Length <> 0 Then
-                    Dim s As String
-                    s = RichTextBox2.Text
-                    My.Computer.Clipboard.SetText(s)
+                    My.Computer.Clipboard.SetText(RichTextBox2.Text)
                     RichTextBox2.Text = ""
                 End If
             ElseIf selectedBox = 3 Then
                 If RichTextBox3.Text.Length <> 0 Then
-                    Dim s As String
-                    s = RichTextBox3.Text
-                    My.Computer.Clipboard.SetText(s)
+                    My.Computer.Clipboard.SetText(RichTextBox3.Text)
                     RichTextBox3.Text = ""
                 End If
             End If
@@ -156,21 +150,15 @@ Partial Public Class Form1
         Try
             If selectedBox = 1 Then
                 If RichTextBox1.Text.Length <> 0 Then
-                    Dim s As String
-                    s = RichTextBox1.Text
-                    My.Computer.Clipboard.SetText(s)
+                    My.Computer.Clipboard.SetText(RichTextBox1.Text)
                 End If
             ElseIf selectedBox = 2 Then
                 If RichTextBox2.Text.Length <> 0 Then
-                    Dim s As String
-                    s = RichTextBox2.Text
-                    My.Computer.Clipboard.SetText(s)
+                    My.Computer.Clipboard.SetText(RichTextBox2.Text)
                 End If
             ElseIf selectedBox = 3 Then
                 If RichTextBox3.Text.Length <> 0 Then
-                    Dim s As String
-                    s = RichTextBox3.Text
-                    My.Computer.Clipboard.SetText(s)
+                    My.Computer.Clipboard.SetText(RichTextBox3.Text)
                 End If
             End If
 
@@ -185,17 +173,11 @@ Partial Public Class Form1
     Private Sub PasteToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles PasteToolStripMenuItem1.Click
         Try
             If selectedBox = 1 Then
-                Dim s As String
-                s = My.Computer.Clipboard.GetText
-                RichTextBox1.Text = s
+                RichTextBox1.Text = My.Computer.Clipboard.GetText
             ElseIf selectedBox = 2 Then
-                Dim s As String
-                s = My.Computer.Clipboard.GetText
-                RichTextBox2.Text = s
+                RichTextBox2.Text = My.Computer.Clipboard.GetText
             ElseIf selectedBox = 3 Then
-                Dim s As String
-                s = My.Computer.Clipboard.GetText
-                RichTextBox3.Text = s
+                RichTextBox3.Text = My.Computer.Clipboard.GetText
             End If
         Catch ex As Exception
         End Try
@@ -371,21 +353,15 @@ Partial Public Class Form1
         Try
             If selectedBox = 1 Then
                 If RichTextBox1.Text.Length <> 0 Then
-                    Dim s As String
-                    s = RichTextBox1.Text
-                    My.Computer.Clipboard.SetText(s)
+                    My.Computer.Clipboard.SetText(RichTextBox1.Text)
                 End If
             ElseIf selectedBox = 2 Then
                 If RichTextBox2.Text.Length <> 0 Then
-                    Dim s As String
-                    s = RichTextBox2.Text
-                    My.Computer.Clipboard.SetText(s)
+                    My.Computer.Clipboard.SetText(RichTextBox2.Text)
                 End If
             ElseIf selectedBox = 3 Then
                 If RichTextBox3.Text.Length <> 0 Then
-                    Dim s As String
-                    s = RichTextBox3.Text
-                    My.Computer.Clipboard.SetText(s)
+                    My.Computer.Clipboard.SetText(RichTextBox3.Text)
                 End If
             End If
 
@@ -401,23 +377,17 @@ Partial Public Class Form1
         Try
             If selectedBox = 1 Then
                 If RichTextBox1.Text.Length <> 0 Then
-                    Dim s As String
-                    s = RichTextBox1.Text
-                    My.Computer.Clipboard.SetText(s)
+                    My.Computer.Clipboard.SetText(RichTextBox1.Text)
                     RichTextBox1.Text = ""
                 End If
             ElseIf selectedBox = 2 Then
                 If RichTextBox2.Text.Length <> 0 Then
-                    Dim s As String
-                    s = RichTextBox2.Text
-                    My.Computer.Clipboard.SetText(s)
+                    My.Computer.Clipboard.SetText(RichTextBox2.Text)
                     RichTextBox2.Text = ""
                 End If
             ElseIf selectedBox = 3 Then
                 If RichTextBox3.Text.Length <> 0 Then
-                    Dim s As String
-                    s = RichTextBox3.Text
-                    My.Computer.Clipboard.SetText(s)
+                    My.Computer.Clipboard.SetText(RichTextBox3.Text)
                     RichTextBox3.Text = ""
                 End If
             End If
@@ -431,17 +401,11 @@ Partial Public Class Form1
     Private Sub PasteToolStripMenuItem2_Click(sender As Object, e As EventArgs) Handles PasteToolStripMenuItem2.Click
         Try
             If selectedBox = 1 Then
-                Dim s As String
-                s = My.Computer.Clipboard.GetText
-                RichTextBox1.Text = s
+                RichTextBox1.Text = My.Computer.Clipboard.GetText
             ElseIf selectedBox = 2 Then
-                Dim s As String
-                s = My.Computer.Clipboard.GetText
-                RichTextBox2.Text = s
+                RichTextBox2.Text = My.Computer.Clipboard.GetText
             ElseIf selectedBox = 3 Then
-                Dim s As String
-                s = My.Computer.Clipboard.GetText
-                RichTextBox3.Text = s
+                RichTextBox3.Text = My.Computer.Clipboard.GetText
             End If
         Catch ex As Exception
         End Try
