@@ -204,12 +204,12 @@ Partial Public Class Form1
             CheckBox2.ForeColor = My.Settings.Titlecolor
             CheckBox3.ForeColor = My.Settings.Titlecolor
 
-            Dim Pah As String
-            Pah = My.Application.Info.DirectoryPath
-            Pah = Pah + "\Pro.txt"
-            If File.Exists(Pah) Then
-                Dim below As String(), picpath As Image
-                below = File.ReadAllLines(Pah)
+            Dim proPath As String
+            proPath = My.Application.Info.DirectoryPath
+            proPath = proPath + "\Pro.txt"
+            If File.Exists(proPath) Then
+                Dim below As String(), picture As Image
+                below = File.ReadAllLines(proPath)
                 If below(1) = 1 Then
                     If below(2) = 1 Then
                         Me.BackgroundImage = My.Resources.Resources.confectionary
@@ -238,19 +238,19 @@ Partial Public Class Form1
                     End If
                 ElseIf below(1) = 2 Then
                     ' Image.FromFile keeps the file open for as long as the image is in use.
-                    picpath = Image.FromFile(below(3))
-                    Me.BackgroundImage = picpath
+                    picture = Image.FromFile(below(3))
+                    Me.BackgroundImage = picture
                     Me.BackgroundImageLayout = ImageLayout.Stretch
                 End If
             Else
                 ' Dispose releases the handle from File.Create before WriteAllLines opens the same
                 ' path.
-                File.Create(Pah).Dispose()
+                File.Create(proPath).Dispose()
                 Dim below As String() = New String(3) {}
                 below(1) = 0                            '2nd line the value will kind of background color / picture
                 below(2) = 0                            '3rd line the value is the kind of background color
                 below(3) = 0
-                File.WriteAllLines(Pah, below)
+                File.WriteAllLines(proPath, below)
             End If
         Catch ex As Exception
 
@@ -280,17 +280,17 @@ Partial Public Class Form1
             RichTextBox1.Text = "0"
             RichTextBox1.SelectionStart = RichTextBox1.Text.Length
         Else
-            Dim smallst1 As String
-            Dim pdum As Integer
+            Dim stripped As String
+            Dim textLength As Integer
             Dim str As String
             Dim n As Integer
             Dim MyChars As Char()
             Dim t As Integer
 
             str = RichTextBox1.Text
-            pdum = RichTextBox1.Text.Length
+            textLength = RichTextBox1.Text.Length
             n = 0
-            For t = 1 To pdum - 1
+            For t = 1 To textLength - 1
                 If str(t - 1) <> "." And str(t - 1) = "0" Then
                     n = n + 1
                 Else
@@ -298,19 +298,19 @@ Partial Public Class Form1
                 End If
             Next
             ' n counts the leading "0" characters ahead of the last character, so a lone "0"
-            ' stays. The loop copies the remaining pdum - n
+            ' stays. The loop copies the remaining textLength - n
             ' characters from the end backwards into MyChars; for "0012", n = 2 and
             ' "12" goes into MyChars(0) and MyChars(1).
             If Not n = 0 Then
-                ReDim MyChars(pdum - n - 1)
-                For t = 1 To pdum - n
-                    MyChars(pdum - n - t) = str(pdum - t)
+                ReDim MyChars(textLength - n - 1)
+                For t = 1 To textLength - n
+                    MyChars(textLength - n - t) = str(textLength - t)
                 Next
-                smallst1 = New String(MyChars)
+                stripped = New String(MyChars)
                 ' Assigning Text raises TextChanged again, so this handler also runs on its own
                 ' output. It also puts the caret at the start, so it is put back at the end,
                 ' where the next typed character belongs.
-                RichTextBox1.Text = smallst1
+                RichTextBox1.Text = stripped
                 RichTextBox1.SelectionStart = RichTextBox1.Text.Length
             End If
         End If

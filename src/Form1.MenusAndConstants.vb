@@ -57,38 +57,38 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub HelpToolStripMenuItem2_Click(sender As Object, e As EventArgs) Handles HelpToolStripMenuItem2.Click
         Try
-            Dim cc As String = My.Application.Info.DirectoryPath
-            Dim dd As Integer
-            dd = cc.Length
-            Dim e1 As Integer
-            ' e1 = 1 adds a backslash only when the folder path lacks one, so the separator is
-            ' never doubled.
-            If cc(dd - 1) = "\" Then
-                e1 = 0
+            Dim folder As String = My.Application.Info.DirectoryPath
+            Dim folderLength As Integer
+            folderLength = folder.Length
+            Dim addSeparator As Integer
+            ' addSeparator = 1 adds a backslash only when the folder path lacks one, so the
+            ' separator is never doubled.
+            If folder(folderLength - 1) = "\" Then
+                addSeparator = 0
             Else
-                e1 = 1
+                addSeparator = 1
             End If
-            ' Layout example: for "C:\App", dd = 6 and e1 = 1. The folder fills 0 to 5, the
-            ' backslash goes to 6 and "Help.pdf" fills 7 to 14.
-            Dim qw(dd + 7 + e1) As Char
-            qw(dd + 8 + e1 - 1) = "f"c
-            qw(dd + 8 + e1 - 2) = "d"c
-            qw(dd + 8 + e1 - 3) = "p"c
-            qw(dd + 8 + e1 - 4) = "."c
-            qw(dd + 8 + e1 - 5) = "p"c
-            qw(dd + 8 + e1 - 6) = "l"c
-            qw(dd + 8 + e1 - 7) = "e"c
-            qw(dd + 8 + e1 - 8) = "H"c
-            If e1 = 1 Then
-                qw(dd + 8 + e1 - 9) = "\"c
+            ' Layout example: for "C:\App", folderLength = 6 and addSeparator = 1. The folder fills
+            ' 0 to 5, the backslash goes to 6 and "Help.pdf" fills 7 to 14.
+            Dim helpPath(folderLength + 7 + addSeparator) As Char
+            helpPath(folderLength + 8 + addSeparator - 1) = "f"c
+            helpPath(folderLength + 8 + addSeparator - 2) = "d"c
+            helpPath(folderLength + 8 + addSeparator - 3) = "p"c
+            helpPath(folderLength + 8 + addSeparator - 4) = "."c
+            helpPath(folderLength + 8 + addSeparator - 5) = "p"c
+            helpPath(folderLength + 8 + addSeparator - 6) = "l"c
+            helpPath(folderLength + 8 + addSeparator - 7) = "e"c
+            helpPath(folderLength + 8 + addSeparator - 8) = "H"c
+            If addSeparator = 1 Then
+                helpPath(folderLength + 8 + addSeparator - 9) = "\"c
             End If
             Dim i1 As Integer
-            For i1 = 1 To dd Step 1
-                qw(i1 - 1) = cc(i1 - 1)
+            For i1 = 1 To folderLength Step 1
+                helpPath(i1 - 1) = folder(i1 - 1)
             Next
             ' The built path goes through TextBox1.Text, so TextBox1 shows the path that was
             ' checked.
-            TextBox1.Text = New String(qw)
+            TextBox1.Text = New String(helpPath)
             ' Existence is checked first, so a missing file gives a message instead of a failed
             ' start.
             If File.Exists(TextBox1.Text) Then

@@ -16,18 +16,18 @@ Partial Public Class Form1
 
         End If
 
-        ' RichtxtText1 is at least 1 here because of the replacement above.
+        ' inputLength is at least 1 here because of the replacement above.
         Dim RichtxtboxInput As String = RichTextBox1.Text
-        Dim RichtxtText1 As Integer = RichtxtboxInput.Length
+        Dim inputLength As Integer = RichtxtboxInput.Length
 
         ' Only a trailing "." is handled here. A leading one, as in ".5", is left in place and
         ' passes the checks below.
-        If RichtxtboxInput.Chars(RichtxtText1 - 1) = "." Then
+        If RichtxtboxInput.Chars(inputLength - 1) = "." Then
 
 
-            Dim TempChar As Char() = New Char(RichtxtText1 - 2) {}
+            Dim TempChar As Char() = New Char(inputLength - 2) {}
 
-            For loop1 As Integer = 1 To RichtxtText1 - 1
+            For loop1 As Integer = 1 To inputLength - 1
 
                 TempChar(loop1 - 1) = RichtxtboxInput.Chars(loop1 - 1)
 
@@ -81,21 +81,21 @@ Partial Public Class Form1
             End If
         Next
 
-        Dim tempint10 As Integer = 0
+        Dim sameCategory As Integer = 0
 
         If (fromCategory = toCategory) Then
 
-            tempint10 = 1
+            sameCategory = 1
 
         Else
 
-            tempint10 = 0
+            sameCategory = 0
 
         End If
 
         ' All three conditions must hold for anything to be converted. When the gate fails,
         ' RichTextBox3 keeps what it showed before, and no message is shown for the fromCategory check.
-        If DecimalCount1 <= 1 And ErrorCount1 = 0 And tempint10 = 1 Then
+        If DecimalCount1 <= 1 And ErrorCount1 = 0 And sameCategory = 1 Then
 
             ' From here on, values are handled as text. Every arithmetic step goes through mulR,
             ' SumR, MinR or CompR, which are passed strings and whose results are stored as text.
