@@ -21,32 +21,33 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub Button26_Click(sender As Object, e As EventArgs) Handles Button26.Click
         If selectedBox = 1 Then
-            ' An empty field is seeded with "0" so dd is at least 1 and the array bound dd - 2 is
-            ' at least -1, an empty array.
+            ' An empty field is seeded with "0" so oldLength is at least 1 and the array bound
+            ' oldLength - 2 is at least -1, an empty array.
             If RichTextBox1.Text.Length = 0 Then
                 RichTextBox1.Text = "0"
             End If
-            Dim dd As Integer = RichTextBox1.Text.Length
-            Dim cc As String = RichTextBox1.Text
-            Dim Delete(dd - 2) As Char
+            Dim oldLength As Integer = RichTextBox1.Text.Length
+            Dim oldText As String = RichTextBox1.Text
+            Dim shortened(oldLength - 2) As Char
             Dim i1 As Integer
-            ' Copies the first dd - 1 characters. For "12", dd = 2 and only index 0 is copied.
-            For i1 = 1 To dd - 1 Step 1
-                Delete(i1 - 1) = cc(i1 - 1)
+            ' Copies the first oldLength - 1 characters. For "12", oldLength = 2 and only index 0
+            ' is copied.
+            For i1 = 1 To oldLength - 1 Step 1
+                shortened(i1 - 1) = oldText(i1 - 1)
             Next
-            RichTextBox1.Text = New String(Delete)
+            RichTextBox1.Text = New String(shortened)
         ElseIf selectedBox = 2 Then
             If RichTextBox2.Text.Length = 0 Then
                 RichTextBox2.Text = "0"
             End If
-            Dim dd As Integer = RichTextBox2.Text.Length
-            Dim cc As String = RichTextBox2.Text
-            Dim Delete(dd - 2) As Char
+            Dim oldLength As Integer = RichTextBox2.Text.Length
+            Dim oldText As String = RichTextBox2.Text
+            Dim shortened(oldLength - 2) As Char
             Dim i1 As Integer
-            For i1 = 1 To dd - 1 Step 1
-                Delete(i1 - 1) = cc(i1 - 1)
+            For i1 = 1 To oldLength - 1 Step 1
+                shortened(i1 - 1) = oldText(i1 - 1)
             Next
-            RichTextBox2.Text = New String(Delete)
+            RichTextBox2.Text = New String(shortened)
         End If
 
     End Sub
